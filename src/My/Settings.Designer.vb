@@ -1,0 +1,56 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My
+
+    <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(), _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "11.0.0.0"), _
+     Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute()> _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+        Public Property securityContext() As Global.SWSecure.SecurityContext
+            Get
+                Return CType(Me("securityContext"), Global.SWSecure.SecurityContext)
+            End Get
+            Set(ByVal value As Global.SWSecure.SecurityContext)
+                Me("securityContext") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute()> _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString), Global.System.Configuration.DefaultSettingValueAttribute("DATA SOURCE=AWS;PASSWORD=<password>;USER ID=INVUSER")> _
+        Public ReadOnly Property Report() As String
+            Get
+                Return CType(Me("Report"), String)
+            End Get
+        End Property
+    End Class
+End Namespace
+
+Namespace My
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.PRIVEREL.My.MySettings
+            Get
+                Return Global.PRIVEREL.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,16 @@
+Public Class TSC_GROUP_MEMBERS
+    Public Property GRM_ID As Long
+    Public Property GRM_GROUP_ID As Long
+    Public Property GRM_MEMBER_ID As Long
+    Public Property GRM_CREATED_BY As String
+    Public Property GRM_CREATED_ON As Date
+    Public Property GRM_MODIFIED_BY As String
+    Public Property GRM_MODIFIED_ON As Date
+    Public Property GRM_VERSION As Long
+    Public Property GRM_DELETED As String
+
+    ''' <summary>
+    ''' Only the member side is navigable; the group is reached through GRM_GROUP_ID alone.
+    ''' </summary>
+    Public Overridable Property TSC_USERS As TSC_USERS
+End Class
