@@ -60,7 +60,7 @@ Public Class CreateEditInventoriesCycleCountsForm
 
     End Sub
 
-    Public Sub LoadBotonesPersonalizados()
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados
         Try
 
             ' The key "AsignarUsuarios" is looked up again when the menu opens. The user list is
@@ -89,7 +89,7 @@ Public Class CreateEditInventoriesCycleCountsForm
     ''' The menu and click handlers read CYCT_TASK_ID and USR_NAME from the row, so those columns
     ''' must stay defined.
     ''' </summary>
-    Public Sub LoadColumnas()
+    Public Sub LoadColumnas() Implements CCLControls.CCLIDatagridControl.LoadColumnas
 
         Try
 
@@ -136,7 +136,7 @@ Public Class CreateEditInventoriesCycleCountsForm
         End Try
     End Sub
 
-    Public Sub LoadDatos(ByVal Initialize As Boolean)
+    Public Sub LoadDatos(ByVal Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
         Try
 
             ' Only one page is fetched. Start record, page size and ordering come from the grid,
@@ -152,7 +152,7 @@ Public Class CreateEditInventoriesCycleCountsForm
         End Try
     End Sub
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
         Try
         Catch ex As Exception
             Throw ex

@@ -104,12 +104,8 @@ Public Class InterfaceItemPricingForm1
                         strconn = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                     End If
 
-                    Using connection As OleDbConnection = New OleDbConnection(strconn)
-                        connection.Open()
-
-                        ' The fourth restriction limits the schema rows to TABLE-type entries.
-                        dtInfo = connection.GetOleDbSchemaTable(OleDbSchemaGuid.Tables,
-                                                                  New Object() {Nothing, Nothing, Nothing, "TABLE"})
+                    dtInfo = ExcelWorkbook.GetSheets(sFileName)
+                    Using dtInfo
 
                         For Each row1 In dtInfo.Rows
                             CmbSheet.Items.Add(row1.Item("TABLE_NAME"))

@@ -72,16 +72,10 @@ Public Class InterfaceItemPricingForm2
                     sConnection = "provider=Microsoft.Jet.OLEDB.4.0; data source=" + sFileName + "; Extended Properties=Excel 8.0;"
                 End If
 
-                Dim xConexion As New OleDb.OleDbConnection(sConnection)
-
                 Dim sQuery As String = "SELECT * FROM [" & sSheetName & "]"
 
-                Dim xDA As New OleDb.OleDbDataAdapter(sQuery, xConexion)
-
                 Dim xDS As New DataSet
-                xDA.Fill(xDS)
-
-                xConexion.Close()
+                ExcelWorkbook.FillSheet(xDS, sFileName, sSheetName)
 
                 t = xDS.Tables(0)
 

@@ -126,7 +126,8 @@ Public Class InterfaceItemPricingForm3
             proc.StartInfo.RedirectStandardError = True
             ' Stream redirection requires UseShellExecute to be False.
             proc.StartInfo.UseShellExecute = False
-            proc.StartInfo.WorkingDirectory = Path
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
+            proc.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             proc.Start()
             proc.WaitForExit(QtyTime)
             proc.Close()
@@ -138,7 +139,8 @@ Public Class InterfaceItemPricingForm3
 
     Private Sub BtnViewBadFile_Click(sender As Object, e As EventArgs) Handles BtnViewBadFile.Click
         If File.Exists(files & ".bad") Then
-            Process.Start("notepad.exe", files & ".bad")
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP), where '\' in arguments is an escape.
+            Process.Start("notepad.exe", IO.Path.GetFullPath(files & ".bad"))
         End If
     End Sub
 

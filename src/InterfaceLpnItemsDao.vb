@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 ''' <summary>
 ''' Runs the LPN and item pricing import procedures for one loader process and reads that process's
 ''' log lines through the context given to the constructor.

@@ -86,10 +86,7 @@ Public Class InterfaceLpnRelocateForm1
                         connstring = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                     End If
 
-                    Using conn As New System.Data.OleDb.OleDbConnection(connstring)
-                        conn.Open()
-                        ' The fourth restriction limits the schema rows to TABLE_TYPE "TABLE".
-                        Dim fullTable As System.Data.DataTable = conn.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
+                    Using fullTable As System.Data.DataTable = ExcelWorkbook.GetSheets(sFileName)
 
                         For Each row As System.Data.DataRow In fullTable.Rows
                             CmbSheet.Items.Add(row("TABLE_NAME"))

@@ -59,18 +59,14 @@ Public Class InterfaceLpnRelocateForm2
                     ConexionStr = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If
 
-                'Estableciendo la conexion
-                Dim cnn As New OleDb.OleDbConnection(ConexionStr)
                 ' The sheet name goes inside the brackets as given, so it must already be the
                 ' Excel OLE DB table name, such as one ending in "$".
                 Dim Query As String = "SELECT * FROM [" & sSheetName & "]"
 
-                Dim Adaptador As New OleDb.OleDbDataAdapter(Query, cnn)
                 Dim DS As New DataSet
 
                 'Llenando
-                Adaptador.Fill(DS)
-                cnn.Close()
+                ExcelWorkbook.FillSheet(DS, sFileName, sSheetName)
                 t = DS.Tables(0)
 
                 Cursor.Current = Cursors.WaitCursor

@@ -125,7 +125,8 @@ Public Class InterfaceLpnRelocateForm3
             p.StartInfo.RedirectStandardError = True
             ' Must be False for the output and error redirection above.
             p.StartInfo.UseShellExecute = False
-            p.StartInfo.WorkingDirectory = Path
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
+            p.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             '' Start the process.
 
             p.Start()
@@ -144,7 +145,8 @@ Public Class InterfaceLpnRelocateForm3
     End Sub
     Private Sub BtnViewBadFile_Click(sender As Object, e As EventArgs) Handles BtnViewBadFile.Click
         If File.Exists(files & ".bad") Then
-            Call System.Diagnostics.Process.Start("notepad.exe", files + ".bad")
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP), where '\' in arguments is an escape.
+            Call System.Diagnostics.Process.Start("notepad.exe", IO.Path.GetFullPath(files + ".bad"))
         End If
     End Sub
     Private WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker

@@ -105,12 +105,8 @@ Public Class InterfaceLpnSettingsForm1
 
                     End If
 
-                    ' Using closes the connection even when reading the schema throws; the error
-                    ' is shown by the Catch below.
-                    Using Cn As New OleDb.OleDbConnection(Cnx)
-                        Cn.Open()
-                        ' The fourth restriction limits the schema rows to table type "TABLE".
-                        Dim dt As DataTable = Cn.GetOleDbSchemaTable(Data.OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
+                    ' An unreadable workbook throws; the error is shown by the Catch below.
+                    Using dt As DataTable = ExcelWorkbook.GetSheets(sFileName)
                         For Each dr As DataRow In dt.Rows
                             CmbSheet.Items.Add(dr("TABLE_NAME"))
 

@@ -143,7 +143,8 @@ Public Class InterfaceLpnSettingsForm3
             myProcess.StartInfo.RedirectStandardError = True
             ' Must be False for the stream redirection above to be allowed.
             myProcess.StartInfo.UseShellExecute = False
-            myProcess.StartInfo.WorkingDirectory = Path
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
+            myProcess.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             myProcess.Start()
 
             myProcess.WaitForExit(WaitTime)
@@ -157,7 +158,8 @@ Public Class InterfaceLpnSettingsForm3
 
     Private Sub BtnViewBadFile_Click(sender As Object, e As EventArgs) Handles BtnViewBadFile.Click
         If File.Exists(files & ".bad") Then
-            Process.Start("notepad.exe", files & ".bad")
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP), where '\' in arguments is an escape.
+            Process.Start("notepad.exe", IO.Path.GetFullPath(files & ".bad"))
         End If
     End Sub
 

@@ -91,12 +91,9 @@ Public Class InterfaceLpnTransferForm1
                         sConnectionString = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                     End If
 
-                    Using objConn = New OleDbConnection(sConnectionString)
-                        objConn.Open()
+                    Using dt As DataTable = ExcelWorkbook.GetSheets(sFileName)
                         'Obtenemos los nombres de las hojas de cálculo para ponerlos en el combo:
-                        Dim dt As DataTable = objConn.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
-                        ' The schema rows are filtered to type "TABLE". ACE/Jet list each
-                        ' worksheet with a trailing "$".
+                        ' Each worksheet is listed with a trailing "$".
                         For Each dr As DataRow In dt.Rows
                             CmbSheet.Items.Add(dr("TABLE_NAME"))
                             If dr("TABLE_NAME") = "TemplateItems$" Then

@@ -57,23 +57,18 @@ Public Class InterfaceLpnTransferForm2
         Try
             If File.Exists(sFileName) Then
                 Dim oledbconnstring As String = ""
-                Dim oledbconn As OleDb.OleDbConnection
                 Dim sSQL As String
-                Dim oledbdadapter As OleDb.OleDbDataAdapter
                 Dim ds As DataSet
                 If sFileExt = "xlsx" Then
                     oledbconnstring = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
                 Else
                     oledbconnstring = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If
-                oledbconn = New OleDb.OleDbConnection(oledbconnstring)
                 ' Strip "]" from the sheet name so it cannot close the bracketed table name early
                 ' and change the query.
                 sSQL = "SELECT * FROM [" & Replace(sSheetName, "]", "") & "]"
-                oledbdadapter = New OleDb.OleDbDataAdapter(sSQL, oledbconn)
                 ds = New DataSet
-                oledbdadapter.Fill(ds)
-                oledbconn.Close()
+                ExcelWorkbook.FillSheet(ds, sFileName, sSheetName)
                 t = ds.Tables(0)
                 Cursor.Current = Cursors.WaitCursor
                 ' This counts data rows only. With HDR=Yes, the first sheet row supplies the

@@ -128,7 +128,8 @@ Public Class InterfaceLpnTransferForm3
             pProcess.StartInfo.RedirectStandardOutput = True
             pProcess.StartInfo.RedirectStandardError = True
             pProcess.StartInfo.UseShellExecute = False
-            pProcess.StartInfo.WorkingDirectory = Path
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
+            pProcess.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             pProcess.Start()
             pProcess.WaitForExit(CInt(Timeout))
             ' Close frees the handle only; a still running process keeps going.
@@ -145,7 +146,8 @@ Public Class InterfaceLpnTransferForm3
 
     Private Sub BtnViewBadFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnViewBadFile.Click
         If File.Exists(Files & ".bad") Then
-            Process.Start("notepad.exe", Files & ".bad")
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP), where '\' in arguments is an escape.
+            Process.Start("notepad.exe", IO.Path.GetFullPath(Files & ".bad"))
         End If
     End Sub
 

@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 ''' <summary>
 ''' Runs the replenishment label import for one loader process and reads that process's log lines.
 ''' </summary>

@@ -104,11 +104,7 @@ Public Class InterfaceReplenishLabelsForm1
                         ConStr = "provider=Microsoft.Jet.OLEDB.4.0; data source=" + sFileName + "; Extended Properties=Excel 8.0;"
                     End If
 
-                    Using con As New OleDb.OleDbConnection(ConStr)
-                        con.Open()
-                        ' The first three restrictions are Nothing, so nothing is filtered except
-                        ' TABLE_TYPE = "TABLE".
-                        Dim dt As Data.DataTable = con.GetOleDbSchemaTable(System.Data.OleDb.OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
+                    Using dt As Data.DataTable = ExcelWorkbook.GetSheets(sFileName)
 
                         For Each row As DataRow In dt.Rows
                             CmbSheet.Items.Add(row("TABLE_NAME"))

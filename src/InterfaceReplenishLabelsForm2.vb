@@ -66,12 +66,9 @@ Public Class InterfaceReplenishLabelsForm2
                 Else
                     ca = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If
-                Dim cn As New Data.OleDb.OleDbConnection(ca)
                 Dim cs = "SELECT * FROM [" + sSheetName + "]"
-                Dim da As New Data.OleDb.OleDbDataAdapter(cs, cn)
                 Dim ds As New DataSet
-                da.Fill(ds)
-                cn.Close()
+                ExcelWorkbook.FillSheet(ds, sFileName, sSheetName)
 
                 t = ds.Tables(0)
                 Windows.Forms.Cursor.Current = Cursors.WaitCursor

@@ -146,7 +146,8 @@ Public Class InterfaceReplenishLabelsForm3
             _Process.StartInfo.RedirectStandardOutput = True
             _Process.StartInfo.RedirectStandardError = True
             _Process.StartInfo.UseShellExecute = False
-            _Process.StartInfo.WorkingDirectory = Path
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
+            _Process.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
 
             _Process.Start()
             _Process.WaitForExit(CInt(_Timeout))
@@ -160,7 +161,8 @@ Public Class InterfaceReplenishLabelsForm3
 
     Private Sub BtnViewBadFile_Click(sender As Object, e As EventArgs) Handles BtnViewBadFile.Click
         If File.Exists(files & ".bad") Then
-            System.Diagnostics.Process.Start("notepad.exe", files & ".bad")
+            ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP), where '\' in arguments is an escape.
+            System.Diagnostics.Process.Start("notepad.exe", IO.Path.GetFullPath(files & ".bad"))
         End If
     End Sub
 

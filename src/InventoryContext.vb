@@ -1,6 +1,6 @@
 Imports System.Data.Entity
 Imports System.Data.Entity.Infrastructure
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 
 ''' <summary>
 ''' Context over the inventory schema. Tables and views are exposed as DbSet properties, and stored
@@ -85,6 +85,7 @@ Public Class InventoryContext
     Public Property TLY_LANES() As DbSet(Of TLY_LANES)
     Public Property VSC_USERS_TASKS_VO1() As DbSet(Of VSC_USERS_TASKS_VO1)
     Public Property VIN_INVENTORY_TASKLINES_VO4() As DbSet(Of VIN_INVENTORY_TASKLINES_VO4)
+    Public Property VIN_INVENTORY_TASKLINES_VO5() As DbSet(Of VIN_INVENTORY_TASKLINES_VO5)
     Public Property VIN_LPNS_VO7() As DbSet(Of VIN_LPNS_VO7)
     Public Property TMT_OWNER_DEPOTS() As DbSet(Of TMT_OWNER_DEPOTS)
     Public Property VIN_INVENTORY_LPNITEMS_VO1() As DbSet(Of VIN_INVENTORY_LPNITEMS_VO1)
@@ -2432,6 +2433,331 @@ Public Class InventoryContext
 
 
         Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_MAIN_SP_EDIT_QUALITY_STATE2", P_LPNITEM_IDParameter, P_NEW_QUALITY_STATE_IDParameter, P_QTYParameter, P_USERNAMEParameter, P_MSG, P_DST_LPNITEM_ID)
+    End Function
+
+    ''' <summary>
+    ''' P_SKUS carries the item ids (MAI_ID) of the inventory as one comma list, for example
+    ''' "12,15,20". P_MSG is an output.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_INVTCOUNT_ITEMS_CREATE(P_INVENTORY_ID As Nullable(Of Decimal), P_SKUS As String, P_USERNAME As String, P_MSG As ObjectParameter) As Integer
+        Dim P_INVENTORY_IDParameter As ObjectParameter
+        If P_INVENTORY_ID.HasValue Then
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", P_INVENTORY_ID)
+        Else
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", GetType(Decimal))
+        End If
+
+        Dim P_SKUSParameter As ObjectParameter
+        If P_SKUS IsNot Nothing Then
+            P_SKUSParameter = New ObjectParameter("P_SKUS", P_SKUS)
+        Else
+            P_SKUSParameter = New ObjectParameter("P_SKUS", GetType(String))
+        End If
+
+        Dim P_USERNAMEParameter As ObjectParameter
+        If P_USERNAME IsNot Nothing Then
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", P_USERNAME)
+        Else
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", GetType(String))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_INVTCOUNT_ITEMS_CREATE", P_INVENTORY_IDParameter, P_SKUSParameter, P_USERNAMEParameter, P_MSG)
+    End Function
+
+    ''' <summary>
+    ''' Returns in P_QUERY_RESULT the text of the query over the counts of one inventory, and in
+    ''' P_COUNT_QUERY the number of rows it has before paging. Both are caller-created outputs.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_VIN_INVENTORY_COUNTS_VO3(P_INVENTORY_ID As Nullable(Of Decimal), P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter) As Integer
+        Dim P_INVENTORY_IDParameter As ObjectParameter
+        If P_INVENTORY_ID.HasValue Then
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", P_INVENTORY_ID)
+        Else
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", GetType(Decimal))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_VIN_INVENTORY_COUNTS_VO3", P_INVENTORY_IDParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY)
+    End Function
+
+    ''' <summary>
+    ''' Same outputs as PK_INVT_INVENTORIES_SP_VIN_INVENTORY_COUNTS_VO3, for the results of the
+    ''' inventory.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_TIN_INVENTORY_RESULTS(P_INVENTORY_ID As Nullable(Of Decimal), P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter) As Integer
+        Dim P_INVENTORY_IDParameter As ObjectParameter
+        If P_INVENTORY_ID.HasValue Then
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", P_INVENTORY_ID)
+        Else
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", GetType(Decimal))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_TIN_INVENTORY_RESULTS", P_INVENTORY_IDParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY)
+    End Function
+
+    ''' <summary>
+    ''' P_COUNT is the count number whose tasks are listed. P_QUERY_RESULT and P_COUNT_QUERY are
+    ''' caller-created outputs.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_VIN_INVENTORY_TASKS_VO2(P_INVENTORY_ID As Nullable(Of Decimal), P_COUNT As Nullable(Of Decimal), P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter) As Integer
+        Dim P_INVENTORY_IDParameter As ObjectParameter
+        If P_INVENTORY_ID.HasValue Then
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", P_INVENTORY_ID)
+        Else
+            P_INVENTORY_IDParameter = New ObjectParameter("P_INVENTORY_ID", GetType(Decimal))
+        End If
+
+        Dim P_COUNTParameter As ObjectParameter
+        If P_COUNT.HasValue Then
+            P_COUNTParameter = New ObjectParameter("P_COUNT", P_COUNT)
+        Else
+            P_COUNTParameter = New ObjectParameter("P_COUNT", GetType(Decimal))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_VIN_INVENTORY_TASKS_VO2", P_INVENTORY_IDParameter, P_COUNTParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY)
+    End Function
+
+    ''' <summary>
+    ''' P_LOCATIONS is the location filter "lanes;column;P/I;height;depth". P_QUERY_RESULT and
+    ''' P_COUNT_QUERY are caller-created outputs.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_INVT_TASK_LOCATIONS(P_INVT_TASK_ID As Nullable(Of Decimal), P_DEPOT_ID As Nullable(Of Decimal), P_LOCATIONS As String, P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter) As Integer
+        Dim P_INVT_TASK_IDParameter As ObjectParameter
+        If P_INVT_TASK_ID.HasValue Then
+            P_INVT_TASK_IDParameter = New ObjectParameter("P_INVT_TASK_ID", P_INVT_TASK_ID)
+        Else
+            P_INVT_TASK_IDParameter = New ObjectParameter("P_INVT_TASK_ID", GetType(Decimal))
+        End If
+
+        Dim P_DEPOT_IDParameter As ObjectParameter
+        If P_DEPOT_ID.HasValue Then
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", P_DEPOT_ID)
+        Else
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", GetType(Decimal))
+        End If
+
+        Dim P_LOCATIONSParameter As ObjectParameter
+        If P_LOCATIONS IsNot Nothing Then
+            P_LOCATIONSParameter = New ObjectParameter("P_LOCATIONS", P_LOCATIONS)
+        Else
+            P_LOCATIONSParameter = New ObjectParameter("P_LOCATIONS", GetType(String))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_INVT_TASK_LOCATIONS", P_INVT_TASK_IDParameter, P_DEPOT_IDParameter, P_LOCATIONSParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY)
+    End Function
+
+    ''' <summary>
+    ''' P_LOCATIONS is the location filter "lanes;column;P/I;height;depth". P_QUERY_RESULT and
+    ''' P_COUNT_QUERY are caller-created outputs.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_SP_GET_LOCATIONS(P_LOCATIONS As String, P_DEPOT_ID As Nullable(Of Decimal), P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter) As Integer
+        Dim P_LOCATIONSParameter As ObjectParameter
+        If P_LOCATIONS IsNot Nothing Then
+            P_LOCATIONSParameter = New ObjectParameter("P_LOCATIONS", P_LOCATIONS)
+        Else
+            P_LOCATIONSParameter = New ObjectParameter("P_LOCATIONS", GetType(String))
+        End If
+
+        Dim P_DEPOT_IDParameter As ObjectParameter
+        If P_DEPOT_ID.HasValue Then
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", P_DEPOT_ID)
+        Else
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", GetType(Decimal))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_SP_GET_LOCATIONS", P_LOCATIONSParameter, P_DEPOT_IDParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY)
+    End Function
+
+    ''' <summary>
+    ''' Counterpart of PK_INVT_INVENTORIES_TIN_INVENTORY_USERS_DELETE. P_RETURNVALUE returns the new
+    ''' INVU_ID; P_RETURNVALUE and P_MSG are outputs.
+    ''' </summary>
+    Public Overridable Function PK_INVT_INVENTORIES_TIN_INVENTORY_USERS_CREATE(P_INVU_INVENTORY_ID As Nullable(Of Decimal), P_INVU_USER_ID As Nullable(Of Decimal), P_USERNAME As String, P_RETURNVALUE As ObjectParameter, P_MSG As ObjectParameter) As Integer
+        Dim P_INVU_INVENTORY_IDParameter As ObjectParameter
+        If P_INVU_INVENTORY_ID.HasValue Then
+            P_INVU_INVENTORY_IDParameter = New ObjectParameter("P_INVU_INVENTORY_ID", P_INVU_INVENTORY_ID)
+        Else
+            P_INVU_INVENTORY_IDParameter = New ObjectParameter("P_INVU_INVENTORY_ID", GetType(Decimal))
+        End If
+
+        Dim P_INVU_USER_IDParameter As ObjectParameter
+        If P_INVU_USER_ID.HasValue Then
+            P_INVU_USER_IDParameter = New ObjectParameter("P_INVU_USER_ID", P_INVU_USER_ID)
+        Else
+            P_INVU_USER_IDParameter = New ObjectParameter("P_INVU_USER_ID", GetType(Decimal))
+        End If
+
+        Dim P_USERNAMEParameter As ObjectParameter
+        If P_USERNAME IsNot Nothing Then
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", P_USERNAME)
+        Else
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", GetType(String))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_INVT_INVENTORIES_TIN_INVENTORY_USERS_CREATE", P_INVU_INVENTORY_IDParameter, P_INVU_USER_IDParameter, P_USERNAMEParameter, P_RETURNVALUE, P_MSG)
+    End Function
+
+    ''' <summary>
+    ''' Works out the replenishment forecast of the owner and depot, then returns the query text
+    ''' over it in P_QUERY_RESULT and its row count in P_COUNT_QUERY. All three of P_QUERY_RESULT,
+    ''' P_COUNT_QUERY and P_MSG are outputs.
+    ''' </summary>
+    Public Overridable Function PK_REPLENISH_SP_REPLENISH_PROCESS_FORECAST(P_OWNER_ID As Nullable(Of Decimal), P_DEPOT_ID As Nullable(Of Decimal), P_USERNAME As String, P_SORT_EXPRESSION As String, P_SKIP As Nullable(Of Decimal), P_TAKE As Nullable(Of Decimal), P_QUERY_RESULT As ObjectParameter, P_COUNT_QUERY As ObjectParameter, P_MSG As ObjectParameter) As Integer
+        Dim P_OWNER_IDParameter As ObjectParameter
+        If P_OWNER_ID.HasValue Then
+            P_OWNER_IDParameter = New ObjectParameter("P_OWNER_ID", P_OWNER_ID)
+        Else
+            P_OWNER_IDParameter = New ObjectParameter("P_OWNER_ID", GetType(Decimal))
+        End If
+
+        Dim P_DEPOT_IDParameter As ObjectParameter
+        If P_DEPOT_ID.HasValue Then
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", P_DEPOT_ID)
+        Else
+            P_DEPOT_IDParameter = New ObjectParameter("P_DEPOT_ID", GetType(Decimal))
+        End If
+
+        Dim P_USERNAMEParameter As ObjectParameter
+        If P_USERNAME IsNot Nothing Then
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", P_USERNAME)
+        Else
+            P_USERNAMEParameter = New ObjectParameter("P_USERNAME", GetType(String))
+        End If
+
+        Dim P_SORT_EXPRESSIONParameter As ObjectParameter
+        If P_SORT_EXPRESSION IsNot Nothing Then
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", P_SORT_EXPRESSION)
+        Else
+            P_SORT_EXPRESSIONParameter = New ObjectParameter("P_SORT_EXPRESSION", GetType(String))
+        End If
+
+        Dim P_SKIPParameter As ObjectParameter
+        If P_SKIP.HasValue Then
+            P_SKIPParameter = New ObjectParameter("P_SKIP", P_SKIP)
+        Else
+            P_SKIPParameter = New ObjectParameter("P_SKIP", GetType(Decimal))
+        End If
+
+        Dim P_TAKEParameter As ObjectParameter
+        If P_TAKE.HasValue Then
+            P_TAKEParameter = New ObjectParameter("P_TAKE", P_TAKE)
+        Else
+            P_TAKEParameter = New ObjectParameter("P_TAKE", GetType(Decimal))
+        End If
+
+
+        Return DirectCast(Me, IObjectContextAdapter).ObjectContext.ExecuteFunction("PK_REPLENISH_SP_REPLENISH_PROCESS_FORECAST", P_OWNER_IDParameter, P_DEPOT_IDParameter, P_USERNAMEParameter, P_SORT_EXPRESSIONParameter, P_SKIPParameter, P_TAKEParameter, P_QUERY_RESULT, P_COUNT_QUERY, P_MSG)
     End Function
 
 End Class

@@ -108,7 +108,7 @@ Public Class QueryInventoiresCycleCountingForm
     'MODIFICAR las columnas tener en cuenta los valores en el Datasource 
     '(Tipos de Datos, Cantidad de columnas etc ,no se puede adicionar ni quitar columnas 
 
-    Public Sub LoadBotonesPersonalizados() 'Botones Personalizados del Encabezado
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados 'Botones Personalizados del Encabezado
 
     End Sub
 
@@ -116,7 +116,7 @@ Public Class QueryInventoiresCycleCountingForm
     ''' Column names and types must match the fields of the VIN_CYCLE_COUNTING_VO1 rows bound in
     ''' LoadDatos.
     ''' </summary>
-    Public Sub LoadColumnas()
+    Public Sub LoadColumnas() Implements CCLControls.CCLIDatagridControl.LoadColumnas
         Try
 
             DatagridControlCCL1.AgregarColumnas("CYCT_ID", "CODIGO", True, GetType(Long), CCLControls.Controls.TipoCampoDataGridView.Normal, True, True, True, CCLControls.Controls.TipoOrden.Asc, True, False, 100, CCLControls.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I", "", False, CCLControls.Controls.CCLBoolean.Falso, "", False, False, Nothing)
@@ -144,7 +144,7 @@ Public Class QueryInventoiresCycleCountingForm
     ''' after an edit passes False. The list is always limited to the owner and depot of ctx, so
     ''' both must be set.
     ''' </summary>
-    Public Sub LoadDatos(Initialize As Boolean)
+    Public Sub LoadDatos(Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
         Try
             ' The button is disabled while loading so a second search can't start. Finally
             ' restores it and the cursor even if the service call fails.
@@ -177,7 +177,7 @@ Public Class QueryInventoiresCycleCountingForm
         End Try
     End Sub
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
         Try
 
         Catch ex As Exception

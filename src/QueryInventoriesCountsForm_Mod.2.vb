@@ -163,7 +163,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
     End Sub
 
-    Public Sub LoadBotonesPersonalizados()
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados
 
         Try
 

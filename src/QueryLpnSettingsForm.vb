@@ -76,7 +76,7 @@ Public Class QueryLpnSettingsForm
         End Try
     End Sub
 
-    Public Sub LoadColumnas()
+    Public Sub LoadColumnas() Implements CCLControls.CCLIDatagridControl.LoadColumnas
         Try
 
             'LST_ID, LST_DOCUMENT, LST_NOTES, LST_DATE, LST_STATE, LST_OWNER_ID, LST_DEPOT_ID
@@ -98,7 +98,7 @@ Public Class QueryLpnSettingsForm
     ''' Initialize is True for a new search (button or Enter in the document box) and False for
     ''' refreshes after add, edit, delete, confirm or a grid data request.
     ''' </summary>
-    Public Sub LoadDatos(ByVal Initialize As Boolean)
+    Public Sub LoadDatos(ByVal Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
         Try
             ' The button is disabled while loading so a second click cannot start an overlapping
             ' query. Finally restores it and the cursor even when the query fails.
@@ -117,7 +117,7 @@ Public Class QueryLpnSettingsForm
         End Try
     End Sub
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
     End Sub
 
     ''' <summary>
@@ -190,7 +190,7 @@ Public Class QueryLpnSettingsForm
         End If
     End Sub
 
-    Public Sub LoadBotonesPersonalizados()
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados
         Try
             ' Images(0) is the single image in ImageList1, keyed "01_refresh.png".
             DatagridControlCCL1.AgregarBoton(LpnSettingsBtnLbl, GetResxMessage("LpnSettingsBtnLbl"), ImageList1.Images(0), True)

@@ -111,7 +111,7 @@ Public Class QueryReplenishTaskToConfirmForm
 
 
 #Region "Otros"
-    Public Sub LoadBotonesPersonalizados()
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados
         Try
 
         Catch ex As Exception
@@ -121,7 +121,7 @@ Public Class QueryReplenishTaskToConfirmForm
 #End Region
 
 #Region "Grilla"
-    Public Sub LoadDatos(Initialize As Boolean)
+    Public Sub LoadDatos(Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             ' The first load passes True and later grid-triggered queries pass False. The grid's
@@ -173,11 +173,11 @@ Public Class QueryReplenishTaskToConfirmForm
 
 #End Region
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
 
     End Sub
 
-    Public Sub LoadColumnas()
+    Public Sub LoadColumnas() Implements CCLControls.CCLIDatagridControl.LoadColumnas
 
     End Sub
 

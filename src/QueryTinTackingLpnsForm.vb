@@ -92,7 +92,7 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
 
     End Sub
 
-    Public Sub LoadBotonesPersonalizados()
+    Public Sub LoadBotonesPersonalizados() Implements CCLControls.CCLIDatagridControl.LoadBotonesPersonalizados
 
         Try
 
@@ -101,7 +101,7 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
         End Try
     End Sub
 
-    Public Sub LoadColumnas() ' Carga el datagridview con sus respectivas columnas
+    Public Sub LoadColumnas() Implements CCLControls.CCLIDatagridControl.LoadColumnas ' Carga el datagridview con sus respectivas columnas
         Try
 
             ' This is the only column given TipoOrden.Descendente. Its caption is the raw field
@@ -145,7 +145,7 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
     ''' Initialize is True for a new search from the button or Enter key. It is False when the grid
     ''' itself asks for data.
     ''' </summary>
-    Public Sub LoadDatos(ByVal Initialize As Boolean)
+    Public Sub LoadDatos(ByVal Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
 
         Try
 
@@ -268,7 +268,7 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
 
     End Sub
 
-    Public Sub LoadDetalleColumnasTipoComboBox()
+    Public Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
 
     End Sub
 

@@ -111,7 +111,7 @@ Public Class ServiceMain
     End Sub
 
 
-    Public Sub TmtInventoryLpniItemsUpdateAll(Lpi_Id As String, UName As String, Lot_Change As String, Lot As String, Expiry_Date_Change As String, Expiry_Date As Date?, Create_Date_Change As String, Create_Date As Date?, Weight_Change As String, Weight As Decimal?, Serial_Change As String, Serial As String)
+    Public Sub TmtInventoryLpniItemsUpdateAll(Lpi_Id As String, UName As String, Lot_Change As String, Lot As String, Expiry_Date_Change As String, Expiry_Date As Date?, Create_Date_Change As String, Create_Date As Date?, Weight_Change As String, Weight As Decimal?, Serial_Change As String, Serial As String) Implements IServiceMain.TmtInventoryLpniItemsUpdateAll
         Try
             Using ctx As New InventoryContext
                 Dim dao As New TinLpnitemsDao(ctx)
@@ -586,6 +586,7 @@ Public Class ServiceMain
             Using ctx As New InventoryContext
                 Dim dao As New TinLpnSettingsLinesDao(ctx)
                 dao.Create(Item, UName)
+                ctx.SaveChanges()
             End Using
         Catch ex As Exception
             Throw
@@ -861,7 +862,7 @@ Public Class ServiceMain
 #End Region
 
 
-    Public Function CreateTasks(INVENTORY_ID As Decimal, TASK_ID As Decimal, UserId As Decimal, COUNT As Decimal, TYPE As String, CREATED_BY As String) As Integer
+    Public Function CreateTasks(INVENTORY_ID As Decimal, TASK_ID As Decimal, UserId As Decimal, COUNT As Decimal, TYPE As String, CREATED_BY As String) As Integer Implements IServiceMain.CreateTasks
         Using ctx As New InventoryContext
             Dim dao As New TmtInventoriesDao(ctx)
             Return dao.CreateTasks(INVENTORY_ID, TASK_ID, UserId, COUNT, TYPE, CREATED_BY)

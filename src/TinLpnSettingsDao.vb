@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 
 Public Class TinLpnSettingsDao
     Dim Context As InventoryContext

@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 
 ''' <summary>
 ''' Data access for the quantity lines of an LPN setting. It works through the shared context passed

@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 Imports PRIVEREL.InventoryContext
 Imports PRIVEREL.InventorySecurityContext
 Imports Oracle.DataAccess.Client

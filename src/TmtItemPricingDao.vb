@@ -1,4 +1,4 @@
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 
 ''' <summary>
 ''' Price list data access. Each write and each run goes through a stored procedure that reports

@@ -1,5 +1,5 @@
 Imports System.Data.Common
-Imports System.Data.Objects
+Imports System.Data.Entity.Core.Objects
 Imports System.Data.Entity.Core.EntityClient
 Imports System.Globalization
 Imports System.Resources

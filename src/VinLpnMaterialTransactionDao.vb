@@ -1,4 +1,4 @@
-Imports System.Data.EntityClient
+Imports System.Data.Entity.Core.EntityClient
 Imports System.Linq
 Imports System.Linq.Expressions
 Imports System.Data

@@ -1,0 +1,15 @@
+-- Item Pricing wizard: Temp\item_pricinglines_<process>.csv (InterfaceItemPricingForm2), header line skipped.
+OPTIONS (SKIP=1)
+LOAD DATA
+APPEND
+INTO TABLE TMT_ITEM_PRICING_LOADER
+FIELDS TERMINATED BY ';'
+TRAILING NULLCOLS
+(
+  IPL_PROCESS_ID,
+  IPL_ITEMPRICING_ID,
+  LSLD_LINE_IDX,
+  IPL_ITEM_SKU,
+  IPL_NEW_VALUE,
+  IPL_CREATED_BY
+)

@@ -1,0 +1,16 @@
+-- Lpn Relocate wizard: Temp\lpn_relocate_<process>.csv (InterfaceLpnRelocateForm2), header line skipped.
+OPTIONS (SKIP=1)
+LOAD DATA
+APPEND
+INTO TABLE TIN_LPN_RELOCATE_LOADER
+FIELDS TERMINATED BY ';'
+TRAILING NULLCOLS
+(
+  LRLD_PROCESS_ID,
+  LRLD_OWNER_ID,
+  LRLD_DEPOT_ID,
+  LRLD_LINE_IDX,
+  LRLD_LPN_CODE,
+  LRLD_LOCATION,
+  LRLD_CREATED_BY
+)

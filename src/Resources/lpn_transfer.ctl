@@ -1,0 +1,20 @@
+-- Lpn Transfer wizard: Temp\lpn_transfer_<process>.csv (InterfaceLpnTransferForm2), header line skipped.
+OPTIONS (SKIP=1)
+LOAD DATA
+APPEND
+INTO TABLE TIN_LPN_TRANSFER_LOADER
+FIELDS TERMINATED BY ';'
+TRAILING NULLCOLS
+(
+  LTLD_PROCESS_ID,
+  LTLD_OWNER_ID,
+  LTLD_DEPOT_ID,
+  LTLD_LINE_IDX,
+  LTLD_LPN_SRC,
+  LTLD_SKU,
+  LTLD_LOT,
+  LTLD_QTY,
+  LTLD_LPN_DST,
+  LTLD_LOCATION_DST,
+  LTLD_CREATED_BY
+)

@@ -1,0 +1,19 @@
+-- Replenish Labels wizard: Temp\repenish_locations_<process>.csv (InterfaceReplenishLabelsForm2), header line skipped.
+OPTIONS (SKIP=1)
+LOAD DATA
+APPEND
+INTO TABLE TRP_REPLENISH_LOC_LOADER
+FIELDS TERMINATED BY ';'
+TRAILING NULLCOLS
+(
+  RPLD_PROCESS_ID,
+  RPLD_OWNER_ID,
+  RPLD_DEPOT_ID,
+  RPLD_LINE_IDX,
+  RPLD_LOCATION,
+  RPLD_SKU,
+  RPLD_STOCK_MIN,
+  RPLD_STOCK_MAX,
+  RPLD_CREATED_BY,
+  RPLD_CREATED_ON
+)

@@ -1,0 +1,29 @@
+Public Class VrpConnectedUsersVo2Dao
+    Private Context As InventoryContext
+
+    Public Sub New(Context As InventoryContext)
+        Me.Context = Context
+    End Sub
+
+    ''' <summary>
+    ''' Every user of the owner and depot with the number of tasks. User filters by part of the
+    ''' user name, LogType "I" keeps connected users only.
+    ''' </summary>
+    Public Function GetAllUsers(OwnerId As Long, DepotId As Long, SortExpression As String, Optional User As String = Nothing, Optional LogType As String = Nothing) As List(Of VRP_CONNECTED_USERS_VO2)
+        Try
+            Dim UserU As String = If(User, "").ToUpper
+            Dim list = From o In Context.VRP_CONNECTED_USERS_VO2
+                       Where o.LOG_OWNER_ID = OwnerId And o.LOG_DEPOT_ID = DepotId _
+                       And (o.USR_NAME.ToUpper.Contains(UserU) Or UserU = "") _
+                       And (o.LOG_LOG_TYPE = LogType Or String.IsNullOrEmpty(LogType))
+                       Select o
+            If Not String.IsNullOrEmpty(SortExpression) Then
+                list = Util.OrderBy(list, SortExpression)
+            End If
+            Return list.ToList
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+End Class
