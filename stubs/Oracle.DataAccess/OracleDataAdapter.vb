@@ -12,6 +12,15 @@ Namespace Oracle.DataAccess.Client
             SelectCommand = New OracleCommand(selectCommandText, selectConnection)
         End Sub
 
+        Public Shadows Property SelectCommand As OracleCommand
+            Get
+                Return CType(MyBase.SelectCommand, OracleCommand)
+            End Get
+            Set(value As OracleCommand)
+                MyBase.SelectCommand = value
+            End Set
+        End Property
+
     End Class
 
 End Namespace
