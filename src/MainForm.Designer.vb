@@ -27,6 +27,7 @@ Partial Class MainForm
         Me.MenuStrip = New System.Windows.Forms.MenuStrip()
         Me.InventarioToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InventarioDeMaterialesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LpnTransactionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LPNToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReplanishTaskToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -93,7 +94,7 @@ Partial Class MainForm
         '
         'InventarioToolStripMenuItem
         '
-        Me.InventarioToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InventarioDeMaterialesToolStripMenuItem, Me.LPNToolStripMenuItem, Me.TaskToolStripMenuItem, Me.InventoriesToolStripMenuItem, Me.LPNSETTINGSToolStripMenuItem, Me.ITEMPRICINGToolStripMenuItem, Me.LpnBookingsToolStripMenuItem, Me.InterfacesToolStripMenuItem, Me.TrackingLpnsToolStripMenuItem, Me.QualityStatesToolStripMenuItem})
+        Me.InventarioToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InventarioDeMaterialesToolStripMenuItem, Me.LpnTransactionsToolStripMenuItem, Me.LPNToolStripMenuItem, Me.TaskToolStripMenuItem, Me.InventoriesToolStripMenuItem, Me.LPNSETTINGSToolStripMenuItem, Me.ITEMPRICINGToolStripMenuItem, Me.LpnBookingsToolStripMenuItem, Me.InterfacesToolStripMenuItem, Me.TrackingLpnsToolStripMenuItem, Me.QualityStatesToolStripMenuItem})
         Me.InventarioToolStripMenuItem.Name = "InventarioToolStripMenuItem"
         Me.InventarioToolStripMenuItem.Size = New System.Drawing.Size(72, 20)
         Me.InventarioToolStripMenuItem.Text = "Inventario"
@@ -103,6 +104,12 @@ Partial Class MainForm
         Me.InventarioDeMaterialesToolStripMenuItem.Name = "InventarioDeMaterialesToolStripMenuItem"
         Me.InventarioDeMaterialesToolStripMenuItem.Size = New System.Drawing.Size(153, 22)
         Me.InventarioDeMaterialesToolStripMenuItem.Text = "LPN HISTORY"
+        '
+        'LpnTransactionsToolStripMenuItem
+        '
+        Me.LpnTransactionsToolStripMenuItem.Name = "LpnTransactionsToolStripMenuItem"
+        Me.LpnTransactionsToolStripMenuItem.Size = New System.Drawing.Size(153, 22)
+        Me.LpnTransactionsToolStripMenuItem.Text = "LPN TRANSACTIONS"
         '
         'LPNToolStripMenuItem
         '
@@ -505,6 +512,7 @@ Partial Class MainForm
     Friend WithEvents LblOwner As System.Windows.Forms.Label
     Friend WithEvents InventarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InventarioDeMaterialesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LpnTransactionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LPNToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TaskToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReplanishTaskToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

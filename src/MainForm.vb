@@ -194,6 +194,18 @@ Public Class MainForm
 
     End Sub
 
+    Private Sub LpnTransactionsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LpnTransactionsToolStripMenuItem.Click
+        Try
+            Dim frm As New QueryLpnMaterialTransactionsForm(ctx)
+
+            frm.MdiParent = Me
+            frm.Show()
+
+        Catch ex As Exception
+            CCLUtilidades.ShowError(ex)
+        End Try
+    End Sub
+
     Private Sub LPNToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LPNToolStripMenuItem.Click
         Dim frm As New QueryLpniItemsForm_Mod(ctx)
 

@@ -186,6 +186,57 @@ Public Class QueryLpnItemsHistoryForm
             CCLControls.CCLUtilidades.ShowError(ex)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The history rows are stock at a past date and carry no LPN item id, so both buttons work, as
+    ''' the LPN screen's buttons of the same names do, on the LPN items that hold that stock now.
+    ''' </summary>
+    Private Sub DatagridControlCCL1_DalvodexClickBotones(ByVal NombreBoton As String, ByVal Row As System.Data.DataRow, ByVal CurrentCell As System.Windows.Forms.DataGridViewCell, ByVal DatosSeleccionados As CCLControls.DatagridControlDataSet.DatosDataTable) Handles DatagridControlCCL1.CCLClickBotones
+        Try
+            Dim items As DataTable = CurrentItems(DatosSeleccionados)
+            If items.Rows.Count = 0 Then
+                CCLControls.CCLUtilidades.ShowAlert("Los registros seleccionados ya no tienen existencias")
+                Exit Sub
+            End If
+            Select Case NombreBoton
+                Case "Abrir"
+                    Dim formEdicionLineasLpn As New CreateEditLpnItemsForm_Mod(ctx, items)
+                    formEdicionLineasLpn.MdiParent = Me.MdiParent
+                    formEdicionLineasLpn.Show()
+                    AddHandler formEdicionLineasLpn.FormClosed, Sub(s, ev) Excecute(True)
+                Case "EstadosCalidad"
+                    Dim formEsdoCalidadLpnIts As New EditAllLpnItems(ctx, items)
+                    formEsdoCalidadLpnIts.MdiParent = Me.MdiParent
+                    formEsdoCalidadLpnIts.Show()
+            End Select
+        Catch ex As Exception
+            CCLControls.CCLUtilidades.ShowError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The current LPN items (rows of the LPN screen's query) with the LPN, SKU, quality state,
+    ''' lot and serial of the given history rows.
+    ''' </summary>
+    Private Function CurrentItems(ByVal Rows As DataTable) As DataTable
+        Dim items As New DataTable
+        Dim ids As New List(Of String)
+        For Each r As DataRow In Rows.Rows
+            Dim ht As Hashtable = service.TmtInventoryGetLpnitemsQueryString(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, 1, Nothing, 0, 0, r("LPN_CODE").ToString, r("MAI_SKU").ToString,
+                                                                             Nothing, r("LPI_LOT").ToString, r("LPI_SERIAL").ToString, Nothing, Convert.ToDecimal(r("QST_ID")), Nothing)
+            Dim found As DataTable = service.TmtInventoryGetQueryResultSet(CStr(ht("1")))
+            If items.Columns.Count = 0 Then items = found.Clone()
+            For Each f As DataRow In found.Rows
+                ' An empty lot or serial is no filter for the query, so they are matched here.
+                If f("LPI_LOT").ToString = r("LPI_LOT").ToString AndAlso f("LPI_SERIAL").ToString = r("LPI_SERIAL").ToString AndAlso
+                   Not ids.Contains(f("LPI_ID").ToString) Then
+                    ids.Add(f("LPI_ID").ToString)
+                    items.ImportRow(f)
+                End If
+            Next
+        Next
+        Return items
+    End Function
 #End Region
 
 #Region "Implementacion CCLIDatagridControl"

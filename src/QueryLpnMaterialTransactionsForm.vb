@@ -46,6 +46,7 @@ Public Class QueryLpnMaterialTransactionsForm
             LoadColumnas()
             LoadDetalleColumnasTipoComboBox()
             LoadBotonesPersonalizados()
+            LoadDatos(True)
         Catch ex As Exception
             Throw ex
         End Try
@@ -146,6 +147,26 @@ Public Class QueryLpnMaterialTransactionsForm
                 auxFechaF = Nothing
             End If
 
+            ' An empty filter box is sent as Nothing, which matches every row; each reason box is the
+            ' service's flag of the same name. List and count get the same filters, so the pager
+            ' matches the rows; the newest movements come first until the user sorts a column.
+            Dim Lpn As String = IIf(TxtLpn.Text.Trim = String.Empty, Nothing, TxtLpn.Text.Trim)
+            Dim Sku As String = IIf(TxtSku.Text.Trim = String.Empty, Nothing, TxtSku.Text.Trim)
+            Dim Document As String = IIf(TxtDocument.Text.Trim = String.Empty, Nothing, TxtDocument.Text.Trim)
+            DatagridControlCCL1.DataSource(Of VIN_LPN_MATERIAL_TRANSACT_VO2)(
+                service.VinLpnMaterialTransactionGetList(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, Lpn, Sku, Nothing, auxFechaI, auxFechaF, Document,
+                                                         ChkInbound.Checked, ChkInitialBalance.Checked, ChkInputSettings.Checked, ChkMoveOrder.Checked,
+                                                         ChkOutbound.Checked, ChkOutputSettings.Checked, ChkPricingInbound.Checked, ChkPricingOutbound.Checked,
+                                                         ChkPutway.Checked, ChkRelocate.Checked, ChkReplenish.Checked, ChkTransferInput.Checked,
+                                                         ChkTransferOutput.Checked, ChkTransit.Checked, ChkUnsuscribe.Checked,
+                                                         DatagridControlCCL1.CCLPaginacionRegistroInicial(Initialize), DatagridControlCCL1.CCLPaginacionCantidadRegistros,
+                                                         DatagridControlCCL1.CCLOrdenamiento("TRL_DATE_TRACKING DESC")),
+                service.VinLpnMaterialTransactionGetListCount(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, Lpn, Sku, Nothing, auxFechaI, auxFechaF, Document,
+                                                              ChkInbound.Checked, ChkInitialBalance.Checked, ChkInputSettings.Checked, ChkMoveOrder.Checked,
+                                                              ChkOutbound.Checked, ChkOutputSettings.Checked, ChkPricingInbound.Checked, ChkPricingOutbound.Checked,
+                                                              ChkPutway.Checked, ChkRelocate.Checked, ChkReplenish.Checked, ChkTransferInput.Checked,
+                                                              ChkTransferOutput.Checked, ChkTransit.Checked, ChkUnsuscribe.Checked))
+
             ' Edit and delete are enabled only when the grid reports a positive estimated row
             ' count. Zero disables both.
             If DatagridControlCCL1.CantidadTotalFilasEstimadas > 0 Then
@@ -180,5 +201,16 @@ Public Class QueryLpnMaterialTransactionsForm
         If e.KeyCode.Equals(Keys.Enter) Then
             LoadDatos(True)
         End If
+    End Sub
+
+    Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click
+        LoadDatos(True)
+    End Sub
+
+    ''' <summary>
+    ''' The grid asks for another page or sort.
+    ''' </summary>
+    Private Sub DatagridControlCCL1_DalvodexConsultarDatos(dtgControl As CCLDatagridControl) Handles DatagridControlCCL1.CCLConsultarDatos
+        LoadDatos(False)
     End Sub
 End Class
