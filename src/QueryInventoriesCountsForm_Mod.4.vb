@@ -65,6 +65,22 @@ Partial Public Class QueryInventoriesCountsForm_Mod
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The inventory's result in figures (lines and units expected, lines and units of the last
+    ''' count), all on one page.
+    ''' </summary>
+    Public Sub LoadDatosInventarioResultado(ByVal Initialize As Boolean)
+        Try
+            If Not Initialize Or Me.DatagridControlCCLInventarioResultado.CCLDatos.Datos.Count = 0 Then
+                Dim InvtId As Long = _Row("INVT_ID")
+                Me.InventoryResultKpi_VO1 = Me.Context.VIN_INVENTORY_RESULTKPI_VO1.Where(Function(o) o.INVT_ID = InvtId).ToList()
+                Me.DatagridControlCCLInventarioResultado.DataSource(Of VIN_INVENTORY_RESULTKPI_VO1)(Me.InventoryResultKpi_VO1, Me.InventoryResultKpi_VO1.Count)
+            End If
+        Catch ex As Exception
+            CCLUtilidades.ShowError(ex)
+        End Try
+    End Sub
+
     Sub LoadDetalleColumnasTipoComboBox() Implements CCLControls.CCLIDatagridControl.LoadDetalleColumnasTipoComboBox
     End Sub
 
@@ -307,6 +323,15 @@ Partial Public Class QueryInventoriesCountsForm_Mod
             CCLUtilidades.ShowError(ex)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A task in a task list, dragged onto the user tree to delete it: ValueItem is the task, Tag
+    ''' "G" marks a group entry, which is not deleted.
+    ''' </summary>
+    Private Class MyListViewItem
+        Inherits ListViewItem
+        Public Property ValueItem As VIN_INVENTORY_TASKS_VO2
+    End Class
 
     Private Sub ListViewSubTareasC1_MouseClick(sender As Object, e As MouseEventArgs)
 

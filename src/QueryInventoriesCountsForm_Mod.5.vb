@@ -111,7 +111,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
         End Try
     End Sub
 
-    Private Sub DatagridControlCCLReconteo_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DatagridControlDataSet.DatosDataTable)
+    Private Sub DatagridControlCCLReconteo_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DatagridControlDataSet.DatosDataTable) Handles DatagridControlCCLReconteo.CCLClickBotones
 
     End Sub
 
@@ -380,7 +380,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
         End Try
     End Sub
 
-    Private Sub DatagridControlCCLInventario_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DatagridControlDataSet.DatosDataTable)
+    Private Sub DatagridControlCCLInventario_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DatagridControlDataSet.DatosDataTable) Handles DatagridControlCCLInventario.CCLClickBotones
         Try
 
             Select Case NombreBoton
@@ -412,6 +412,25 @@ Partial Public Class QueryInventoriesCountsForm_Mod
     Private Sub DatagridControlCCLInventario_DalvodexConsultarDatos(dtgControl As CCLDatagridControl) Handles DatagridControlCCLInventario.CCLConsultarDatos
         Try
             LoadDatosInventario(False)
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    Private Sub DatagridControlCCLInventarioResultado_DalvodexBackgroundWorkerRunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles DatagridControlCCLInventarioResultado.CCLBackgroundWorkerRunWorkerCompleted
+        Try
+            DatagridControlCCLInventarioResultado.ModificarColumna("INVT_ID", False, Nothing)
+            DatagridControlCCLInventarioResultado.ModificarColumna("KPI_SERIE", "Indicador")
+            DatagridControlCCLInventarioResultado.ModificarColumna("KPI_VALUE", True, "Valor", GetType(Decimal))
+        Catch ex As Exception
+
+            ShowError(ex)
+        End Try
+    End Sub
+
+    Private Sub DatagridControlCCLInventarioResultado_DalvodexConsultarDatos(dtgControl As CCLDatagridControl) Handles DatagridControlCCLInventarioResultado.CCLConsultarDatos
+        Try
+            LoadDatosInventarioResultado(False)
         Catch ex As Exception
             ShowError(ex)
         End Try
@@ -476,6 +495,45 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
             End If
 
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    Private Sub DatagridControlCCLTareas_DalvodexConsultarDatos(dtgControl As CCLDatagridControl) Handles DatagridControlCCLTareas.CCLConsultarDatos
+        Try
+            LoadTareas(False)
+        Catch ex As Exception
+            ShowError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The tasks grid's menu, as the recount grid's (INVT_TASK_ID is the task): assign user and
+    ''' priority act on the selected tasks; Activar and Cerrar on the selected task.
+    ''' </summary>
+    Private Sub DatagridControlCCLTareas_DalvodexClickBotonesMenuItems(Sender As Object, NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DataTable) Handles DatagridControlCCLTareas.CCLClickBotonesMenuItems
+        Try
+            Dim strTasksIDS As String = String.Empty
+            For i As Integer = 0 To DatosSeleccionados.Rows.Count - 1
+                If strTasksIDS <> String.Empty Then strTasksIDS &= ","
+                strTasksIDS &= DatosSeleccionados.Rows(i)!INVT_TASK_ID
+            Next
+
+            If NombreBoton.Contains("Usuarios*") Then
+                inventariesDAO.UpdateUserTask(strTasksIDS, NombreBoton.Split("*")(1), ctx.UserName)
+                LoadTareas(False)
+            ElseIf NombreBoton = "TlsMenuItemIncrement" Then
+                ServiceInventory.SpTasksPriorityChange_All(strTasksIDS, Row!TSK_PRIORITY + 1, ctx.UserName)
+                LoadTareas(False)
+            ElseIf NombreBoton = "TlsMenuItemDecrement" Then
+                ServiceInventory.SpTasksPriorityChange_All(strTasksIDS, Row!TSK_PRIORITY - 1, ctx.UserName)
+                LoadTareas(False)
+            ElseIf NombreBoton = "Activar" Then
+                ActivarToolStripMenuItem_Click(Sender, EventArgs.Empty)
+            ElseIf NombreBoton = "Cerrar" Then
+                CerrarToolStripMenuItem_Click(Sender, EventArgs.Empty)
+            End If
         Catch ex As Exception
             ShowError(ex)
         End Try

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports BarcodeLib
-Imports BRIVIVIAControls.BRIVIVIAUtilidades
+Imports CCLControls.CCLUtilidades
 Imports Microsoft.Reporting.WinForms
 Imports SWSecure
 Imports System.Resources
@@ -8,7 +8,7 @@ Imports System.Globalization.CultureInfo
 
 Partial Public Class QueryInventoriesCountsForm_Mod
     Inherits System.Windows.Forms.Form
-    Implements BRIVIVIAControls.CCLIDatagridControl
+    Implements CCLControls.CCLIDatagridControl
 
 #Region " BRIVIVIAControlsFunciones "
 
@@ -16,7 +16,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
     ''' Only edits to TSK_DESCRIPTION are saved, and each one is saved as soon as the cell changes.
     ''' Edits to other columns, or with no row, are ignored.
     ''' </summary>
-    Private Sub DatagridControlBRIVIVIATareas_DalvodexCeldaModificada(ByVal Row As System.Data.DataRow, ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs, ByVal RowState As System.Data.DataRowState, ByVal NombreColumna As String, ByVal TipoAccesoDatos As BRIVIVIAControls.BRIVIVIADatagridControl.TipoDeAccesoADatos, ByRef CeldaConError As Boolean, ByRef MensajeError As String) Handles DatagridControlBRIVIVIATareas.BRIVIVIACeldaModificada
+    Private Sub DatagridControlBRIVIVIATareas_DalvodexCeldaModificada(ByVal Row As System.Data.DataRow, ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs, ByVal RowState As System.Data.DataRowState, ByVal NombreColumna As String, ByVal TipoAccesoDatos As CCLControls.CCLDatagridControl.TipoDeAccesoADatos, ByRef CeldaConError As Boolean, ByRef MensajeError As String) Handles DatagridControlCCLTareas.CCLCeldaModificada
         Try
             If (Row IsNot Nothing) Then
                 If (NombreColumna = "TSK_DESCRIPTION") Then
@@ -35,7 +35,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
     ''' NombreBoton must match the button names configured on the grid control. An unknown name does
     ''' nothing.
     ''' </summary>
-    Private Sub DatagridControlBRIVIVIATareas_DalvodexClickBotones(ByVal NombreBoton As String, ByVal Row As System.Data.DataRow, ByVal CurrentCell As System.Windows.Forms.DataGridViewCell, ByVal DatosSeleccionados As System.Data.DataTable) Handles DatagridControlBRIVIVIATareas.BRIVIVIAClickBotones
+    Private Sub DatagridControlBRIVIVIATareas_DalvodexClickBotones(ByVal NombreBoton As String, ByVal Row As System.Data.DataRow, ByVal CurrentCell As System.Windows.Forms.DataGridViewCell, ByVal DatosSeleccionados As System.Data.DataTable) Handles DatagridControlCCLTareas.CCLClickBotones
         'Variable 
         Dim resu As Integer
         Dim id As String
@@ -188,19 +188,19 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
             '########################################################################
             '## Recupera la lista de tareas a imprimir
-            For indexRow As Integer = 0 To DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Count - 1 Step 1
+            For indexRow As Integer = 0 To DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Count - 1 Step 1
                 PicBarcode = New PictureBox
                 ' The barcode file is named after the task id and written to the application
                 ' directory. Printing the same task again overwrites it, and the directory must be
                 ' writable.
-                JPGFile = My.Application.Info.DirectoryPath & "\" & DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString() + ".jpg"
+                JPGFile = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString() + ".jpg"
                 barcodeGen = New Barcode
                 barcodeGen.IncludeLabel = True
                 barcodeGen.Alignment = AlignmentPositions.LEFT
                 barcodeGen.LabelPosition = LabelPositions.BOTTOMLEFT
                 ' The task id is encoded as Code128 in a 150 by 70 image, with its text printed
                 ' below on the left.
-                PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
+                PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
                 PicBarcode.Image.Save(JPGFile, System.Drawing.Imaging.ImageFormat.Jpeg)
 
                 ' Paths are keyed by selection index. The ContainsValue check keeps a path from
@@ -216,7 +216,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                     Dim copyright As String
 
                     '########
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TitleLbl", langFile.GetString("VinInvetoriesTaskTitleLbl") + DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TitleLbl", langFile.GetString("VinInvetoriesTaskTitleLbl") + DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DepotLbl", langFile.GetString("AppDepotLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DepotLblValue", ctx.Depot.DPT_NAME))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("OwnerLbl", langFile.GetString("AppOwnerLbl")))
@@ -224,20 +224,20 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DateProcessLbl", langFile.GetString("AppDateProcessLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("HourProcessLbl", langFile.GetString("AppHourProcessLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLbl", langFile.GetString("AppTaskNameLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("TSK_DESCRIPTION").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("TSK_DESCRIPTION").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLbl", langFile.GetString("AppTotalLocationLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_LINES").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_LINES").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLbl", langFile.GetString("AppUserLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("USR_NAME").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("USR_NAME").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLbl", langFile.GetString("AppTimeLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("TSK_ELAPSED_TIME").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("TSK_ELAPSED_TIME").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLbl", langFile.GetString("AppCountLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_COUNT").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_COUNT").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLbl", langFile.GetString("AppProgressLbl")))
                     ' INVT_PROGRESS holds a fraction and is shown as a whole percent, truncated
                     ' rather than rounded. For example, 0.857 prints as 85. CDec parses the cell
                     ' text with the current culture.
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLblValue", Math.Truncate(CDec(DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_PROGRESS").Value.ToString()) * 100)))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLblValue", Math.Truncate(CDec(DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_PROGRESS").Value.ToString()) * 100)))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("AuditorLbl", langFile.GetString("AppAuditorLbl")))
 
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("LocationLbl", langFile.GetString("AppLocationLbl")))
@@ -266,7 +266,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
                 ' The task id is parsed from the cell text, so a non-numeric value raises an error
                 ' and ends the run.
-                taskId = CType(DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Long)
+                taskId = CType(DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Long)
 
                 listTasks = ServiceMain.VinInventoriesTaskLinesGetList_vo5(taskId)
 
@@ -339,14 +339,14 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
             '########################################################################
             '## Recupera la lista de tareas a imprimir
-            For indexRow As Integer = 0 To DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Count - 1 Step 1
+            For indexRow As Integer = 0 To DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Count - 1 Step 1
                 PicBarcode = New PictureBox
-                JPGFile = My.Application.Info.DirectoryPath & "\" & DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString() + ".jpg"
+                JPGFile = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString() + ".jpg"
                 barcodeGen = New Barcode
                 barcodeGen.IncludeLabel = True
                 barcodeGen.Alignment = AlignmentPositions.LEFT
                 barcodeGen.LabelPosition = LabelPositions.BOTTOMLEFT
-                PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
+                PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
                 PicBarcode.Image.Save(JPGFile, System.Drawing.Imaging.ImageFormat.Jpeg)
 
                 If (Not htImages.ContainsValue(JPGFile)) Then
@@ -358,7 +358,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                     Dim copyright As String
 
                     '########
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TitleLbl", langFile.GetString("VinInvetoriesTaskTitleLbl") + DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TitleLbl", langFile.GetString("VinInvetoriesTaskTitleLbl") + DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DepotLbl", langFile.GetString("AppDepotLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DepotLblValue", ctx.Depot.DPT_NAME))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("OwnerLbl", langFile.GetString("AppOwnerLbl")))
@@ -366,17 +366,17 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("DateProcessLbl", langFile.GetString("AppDateProcessLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("HourProcessLbl", langFile.GetString("AppHourProcessLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLbl", langFile.GetString("AppTaskNameLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("TSK_DESCRIPTION").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TaskLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("TSK_DESCRIPTION").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLbl", langFile.GetString("AppTotalLocationLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_LINES").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TotalLocationLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_LINES").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLbl", langFile.GetString("AppUserLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("USR_NAME").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("UserLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("USR_NAME").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLbl", langFile.GetString("AppTimeLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("TSK_ELAPSED_TIME").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("TimeLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("TSK_ELAPSED_TIME").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLbl", langFile.GetString("AppCountLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLblValue", DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_COUNT").Value.ToString()))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CountLblValue", DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_COUNT").Value.ToString()))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLbl", langFile.GetString("AppProgressLbl")))
-                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLblValue", Math.Truncate(CDec(DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_PROGRESS").Value.ToString()) * 100)))
+                    reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("ProgressLblValue", Math.Truncate(CDec(DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_PROGRESS").Value.ToString()) * 100)))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("AssistantLbl", langFile.GetString("AppAssistantLbl")))
                     reportParameters.Add(New Microsoft.Reporting.WinForms.ReportParameter("CustomerLbl", langFile.GetString("AppCustomerLbl")))
 
@@ -404,7 +404,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                 Dim taskId As Long
                 Dim listTasks As List(Of VIN_INVENTORY_TASKLINES_VO4)
 
-                taskId = CType(DatagridControlBRIVIVIATareas.BRIVIVIADataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Long)
+                taskId = CType(DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Long)
 
                 ' The vo4 task lines feed the task sheet, while the audit sheet uses the vo5
                 ' lines.
@@ -455,7 +455,6 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
 #Region " Propiedades "
 
-    Friend WithEvents DatagridControlBRIVIVIATareas As BRIVIVIAControls.BRIVIVIADatagridControl
 
 #End Region
 

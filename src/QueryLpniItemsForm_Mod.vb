@@ -13,7 +13,7 @@ Public Class QueryLpniItemsForm_Mod
 #Region "Buscar"
     Private Range As Long = 50
     Private CurrentIndex As Long = 0
-    Private SortGlyphDirection As SortOrder = SortOrder.None
+    Private SortGlyphDirection As System.Windows.Forms.SortOrder = System.Windows.Forms.SortOrder.None
     Public SelectedColumnIndex As Integer = 0
     Public SortExpression As String = String.Empty
     Public Sub New(ByRef ctx As SecurityContext)
