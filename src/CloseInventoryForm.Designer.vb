@@ -87,7 +87,6 @@ Partial Class CloseInventoryForm
         '
         'btnSave
         '
-        Me.btnSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnSave.Dock = System.Windows.Forms.DockStyle.Right
         Me.btnSave.Location = New System.Drawing.Point(780, 0)
         Me.btnSave.Name = "btnSave"

@@ -252,7 +252,7 @@ Public Class CreateEditInventoriesCountsForm
                                                        CCLControls.Controls.TipoCampoDataGridView.sololectura, True, True, True,
                                                        CCLControls.Controls.TipoOrden.ninguno, False, True, 100,
                                                        CCLControls.Controls.TipoDeLetra.Normal, 0, False, False, "A", "I",
-                                                       "dd/MM/yyyy hh:mm:ss")
+                                                       "dd/MM/yyyy HH:mm:ss")
 
             End Using
 

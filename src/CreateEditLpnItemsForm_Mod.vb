@@ -64,7 +64,7 @@ Public Class CreateEditLpnItemsForm_Mod
                 CmbQualityState.DataSource = service.TmtInventoryGetQualityStates(ctx.Owner.OWN_ID)
                 CmbQualityState.DisplayMember = "QST_NAME"
                 CmbQualityState.ValueMember = "QST_ID"
-                CmbQualityState.SelectedValue = Convert.ToInt64(row("QST_ID"))
+                CmbQualityState.SelectedValue = Convert.ToDecimal(row("QST_ID"))
 
                 LoadAdditionalFields(Convert.ToInt64(row("LPI_ID")))
             Else

@@ -53,6 +53,7 @@ Public Class CreateEditLpnSettingsForm
                 DatagridControlCCL.CCLBotonAgregar.Enabled = False
                 DatagridControlCCL.CCLBotonEditar.Enabled = False
                 DatagridControlCCL.CCLBotonEliminar.Enabled = False
+                DatagridControlCCL.CCLToolBarr.Items("btnLpnSettingsImport").Enabled = False
             Else
                 LoadDatos(True)
             End If
@@ -188,6 +189,7 @@ Public Class CreateEditLpnSettingsForm
                         DatagridControlCCL.CCLBotonAgregar.Enabled = True
                         DatagridControlCCL.CCLBotonEditar.Enabled = True
                         DatagridControlCCL.CCLBotonEliminar.Enabled = True
+                        DatagridControlCCL.CCLToolBarr.Items("btnLpnSettingsImport").Enabled = True
 
                         ' CreateObject left only depot and owner set. Restoring LST_ID points
                         ' LoadDatos, new lines and the import dialog at the header just inserted.
@@ -426,8 +428,8 @@ Public Class CreateEditLpnSettingsForm
                                                     DatagridControlCCL.CCLPaginacionCantidadRegistros, DatagridControlCCL.CCLOrdenamiento)
             DatagridControlCCL.DataSource(Of VIN_LPN_SETTINGSLINES_VO1)(lines, service.TinLpnSettingsLinesGetListCount(o.LST_ID))
 
-            ' A document in state "CO" locks the header text and the line add, search and delete
-            ' buttons. The check is skipped right after the first save, while action is still
+            ' A document in state "CO" locks the header text and the line add, search, delete and
+            ' import buttons. The check is skipped right after the first save, while action is still
             ' CREATE.
             If action = Util.ActionForm.EDIT Then
                 If o.LST_STATE = "CO" Then
@@ -436,6 +438,7 @@ Public Class CreateEditLpnSettingsForm
                     DatagridControlCCL.CCLBotonAgregar.Enabled = False
                     DatagridControlCCL.CCLBotonEditar.Enabled = False
                     DatagridControlCCL.CCLBotonEliminar.Enabled = False
+                    DatagridControlCCL.CCLToolBarr.Items("btnLpnSettingsImport").Enabled = False
                 End If
             End If
 
@@ -491,6 +494,7 @@ Public Class CreateEditLpnSettingsForm
                 SettingLinesCreate.LSL_PRICETAX = RowNew.LSL_QTY * RowNew.LSL_ITEM_PRICE
                 SettingLinesCreate.LSL_PACKAGING = RowNew.LSL_PACKAGING
                 SettingLinesCreate.LSL_UOM_ID = RowNew.LSL_UOM_ID
+                SettingLinesCreate.LSL_ITEM_WEIGHT = RowNew.LSL_ITEM_WEIGHT
                 TinLpnSettingsLinesDao.Create(SettingLinesCreate, ctx.UserName)
                 ' Reads back the key set by Create so the grid row carries the LSL_ID that editing
                 ' and deleting look up.
@@ -555,6 +559,7 @@ Public Class CreateEditLpnSettingsForm
                     SettingLinesCreate.LSL_PRICETAX = lpnsettingslines_jsons.LSL_QTY * lpnsettingslines_jsons.LSL_ITEM_PRICE
                     SettingLinesCreate.LSL_PACKAGING = lpnsettingslines_jsons.LSL_PACKAGING
                     SettingLinesCreate.LSL_UOM_ID = lpnsettingslines_jsons.LSL_UOM_ID
+                    SettingLinesCreate.LSL_ITEM_WEIGHT = lpnsettingslines_jsons.LSL_ITEM_WEIGHT
                     TinLpnSettingsLinesDao.Create(SettingLinesCreate, ctx.UserName)
                     lpnsettingslines_jsons.LSL_ID = SettingLinesCreate.LSL_ID
                     lines.Add(lpnsettingslines_jsons)

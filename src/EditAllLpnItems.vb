@@ -68,8 +68,9 @@ Public Class EditAllLpnItems
             TabMateriales.Text = rs.GetString("AppInfoGeneral")
             BtnClose.Text = rs.GetString("AppCloseBtn")
             BtnSave.Text = rs.GetString("AppUpdateBtn")
-            LblSku.Text = rs.GetString("AppNumSkuLbl")
-            LblLpn.Text = rs.GetString("AppNumLpnLbl")
+            ' The designer puts LblLpn beside TxtSku and LblSku beside TxtLpn.
+            LblSku.Text = rs.GetString("AppNumLpnLbl")
+            LblLpn.Text = rs.GetString("AppNumSkuLbl")
             LblDescription.Text = rs.GetString("AppQtyLbl")
             LblQualityState.Text = rs.GetString("AppQualityStatesLbl")
         End Using

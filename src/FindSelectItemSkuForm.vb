@@ -94,9 +94,10 @@ Public Class FindSelectItemSkuForm
 
     Private Sub BntSave_Click(sender As Object, e As EventArgs) Handles BntSave.Click
         If ValidateFields() Then
-            ' The lookup reruns only when none has been done yet or the last one found nothing.
-            ' Save then stops while the SKU is still unknown, with the SKU box left red.
-            If item Is Nothing Then
+            ' The lookup reruns when none has been done yet, the last one found nothing or the SKU
+            ' was changed since. Save then stops while the SKU is still unknown, with the SKU box
+            ' left red.
+            If item Is Nothing OrElse item.MAI_SKU <> Me.TxtSku.Text Then
                 LoadDatosTmtItems(True)
                 If item Is Nothing Then
                     Return

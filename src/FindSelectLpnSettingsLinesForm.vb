@@ -115,7 +115,9 @@ Public Class FindSelectLpnSettingsLinesForm
             For Each r As DataRow In service.TmtInventoryGetQueryResultSet(CStr(Results("1"))).Rows
                 Found.Add(ToLine(r))
             Next
+            ' A new list makes new columns, so they are styled again.
             DataGridView1.DataSource = Found
+            ApplyCustomStyleDG1()
             EstimatedRowCount = CLng(Results("2"))
 
             BtnRefresh.Enabled = EstimatedRowCount <> 0
@@ -188,6 +190,7 @@ Public Class FindSelectLpnSettingsLinesForm
             End If
         Next
         DgvAddedItem.DataSource = l.ToArray()
+        ApplyCustomStyleDG2()
         CountQty()
     End Sub
 
@@ -206,6 +209,7 @@ Public Class FindSelectLpnSettingsLinesForm
             l.Remove(Line)
         Next
         DgvAddedItem.DataSource = l.ToArray()
+        ApplyCustomStyleDG2()
         CountQty()
     End Sub
 

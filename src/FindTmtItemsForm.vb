@@ -81,7 +81,7 @@ Public Class FindTmtItemsForm
             Dim ItTId As Long = CLng(CmbTypeItem.SelectedValue)
 
             DataGridView1.DataSource = ServiceInbound.TmtItemsGetFilter(ctx.Owner.OWN_ID, CurrentIndex, Range, TxtSku.Text.Trim, TxtDescription.Text, ItTId, Nothing, Nothing, Nothing, TxtSku2.Text.Trim)
-            EstimatedRowCount = ServiceInbound.TmtItemsGetCountByFilter(ctx.Owner.OWN_ID, TxtSku.Text, TxtDescription.Text, ItTId, Nothing, Nothing, Nothing, Nothing, TxtSku2.Text.Trim)
+            EstimatedRowCount = ServiceInbound.TmtItemsGetCountByFilter(ctx.Owner.OWN_ID, TxtSku.Text.Trim, TxtDescription.Text, ItTId, Nothing, Nothing, Nothing, Nothing, TxtSku2.Text.Trim)
 
             '' to enable button
             If DataGridView1.Rows.Count > 0 Then
@@ -129,7 +129,7 @@ Public Class FindTmtItemsForm
             Util.ApplyCustomStyleDColumn(DataGridView1, "MAI_SKU2", rm.GetString("TmtItemsSku2Lbl"), 70, 2, True)
 
             Util.ApplyCustomStyleDColumn(DataGridView1, "MAI_DESCRIPTION", rm.GetString("TmtItemsDescriptionLbl"), 200, 3, True)
-            Util.ApplyCustomStyleComboBoxColumn(DataGridView1, Uoms, "UOM_PR", "MAI_UOM_PR_ID", rm.GetString("TmtItemsUomPrLbl"),
+            Util.ApplyCustomStyleComboBoxColumn(DataGridView1, Uoms, "UOM_PR", "MAI_UOM_HANDLING_ID", rm.GetString("TmtItemsUomPrLbl"),
                                                "UOM_DESCRIPTION", "UOM_ID", 120, 4, True)
 
             Util.ApplyCustomStyleDColumn(DataGridView1, "MAI_STATE", rm.GetString("TmtItemsStateLbl"), 70, 5, True)
@@ -152,7 +152,7 @@ Public Class FindTmtItemsForm
             Util.ApplyCustomStyleDColumn(DgvAddedItem, "MAI_SKU", rm.GetString("TmtItemsSkuLbl"), 70, 1, True)
             Util.ApplyCustomStyleDColumn(DgvAddedItem, "MAI_SKU2", rm.GetString("TmtItemsSku2Lbl"), 70, 2, True)
             Util.ApplyCustomStyleDColumn(DgvAddedItem, "MAI_DESCRIPTION", rm.GetString("TmtItemsDescriptionLbl"), 200, 3, True)
-            Util.ApplyCustomStyleComboBoxColumn(DgvAddedItem, Uoms, "UOM_PR", "MAI_UOM_PR_ID", rm.GetString("TmtItemsUomPrLbl"),
+            Util.ApplyCustomStyleComboBoxColumn(DgvAddedItem, Uoms, "UOM_PR", "MAI_UOM_HANDLING_ID", rm.GetString("TmtItemsUomPrLbl"),
                                               "UOM_DESCRIPTION", "UOM_ID", 120, 4, True)
 
 

@@ -44,7 +44,7 @@ Public Class InterfaceItemPricingForm2
         Me.ctx = _ctx
         ' parametros must not be Nothing. Only xls and xlsx are read; any other type leaves t as
         ' it was.
-        If parametros("tipoArchivo") = "xls" Or parametros("tipoArchivo") = "xlsx" Then
+        If LCase(parametros("tipoArchivo")) = "xls" Or LCase(parametros("tipoArchivo")) = "xlsx" Then
             Me.loadRangeFromXls(parametros("archivo"), parametros("hoja"), parametros("tipoArchivo"))
         End If
         SetResources()

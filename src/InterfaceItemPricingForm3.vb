@@ -193,6 +193,7 @@ Public Class InterfaceItemPricingForm3
             _frmMain.BtnNext.Enabled = True
 
             BtnViewBadFile.Visible = bad
+            BtnViewBadFile.Enabled = bad
         Catch ex As Exception
             Throw
         End Try

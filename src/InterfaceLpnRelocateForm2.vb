@@ -31,7 +31,7 @@ Public Class InterfaceLpnRelocateForm2
         ctx = _ctx
 
         ' Only xls and xlsx are read; any other file type leaves t as it was.
-        If parametros("tipoArchivo") = "xls" Or parametros("tipoArchivo") = "xlsx" Then
+        If LCase(parametros("tipoArchivo")) = "xls" Or LCase(parametros("tipoArchivo")) = "xlsx" Then
             loadRangeFromXls(parametros("archivo"), parametros("hoja"), parametros("tipoArchivo"))
         End If
 
@@ -87,7 +87,7 @@ Public Class InterfaceLpnRelocateForm2
                 strData &= vbNewLine
 
                 Dim Intf_inf = $"{UId};{ctx.Owner.OWN_ID};{ctx.Depot.DPT_ID};"
-                Dim UserData As String = $";{ctx.UserName};"
+                Dim UserData As String = $"{ctx.UserName};"
                 Dim iLinea As Integer = 1
                 For Each row As DataRow In t.Rows
                     ' Each data line is process id, owner, depot, a 1-based line index in sheet

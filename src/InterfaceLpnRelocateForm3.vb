@@ -197,6 +197,7 @@ Public Class InterfaceLpnRelocateForm3
             mdi.BtnBack.Enabled = True
             mdi.BtnNext.Enabled = True
             BtnViewBadFile.Visible = bad
+            BtnViewBadFile.Enabled = bad
         Catch ex As Exception
             Throw
         End Try

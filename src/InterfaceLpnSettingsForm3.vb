@@ -221,6 +221,7 @@ Public Class InterfaceLpnSettingsForm3
             ParentForm.BtnBack.Enabled = True
             ParentForm.BtnNext.Enabled = True
             BtnViewBadFile.Visible = bad
+            BtnViewBadFile.Enabled = bad
         Catch ex As Exception
             Throw
         End Try

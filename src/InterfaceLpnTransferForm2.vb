@@ -41,7 +41,7 @@ Public Class InterfaceLpnTransferForm2
         ctx = _ctx
         ' Only xls and xlsx are read. For any other type, t keeps its previous value and no CSV is
         ' written.
-        If (parametros("tipoArchivo") = "xls" Or parametros("tipoArchivo") = "xlsx") Then
+        If (LCase(parametros("tipoArchivo")) = "xls" Or LCase(parametros("tipoArchivo")) = "xlsx") Then
             loadRangeFromXls(parametros("archivo"), parametros("hoja"), parametros("tipoArchivo"))
         End If
         SetResources()

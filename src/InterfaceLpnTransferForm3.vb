@@ -219,8 +219,9 @@ Public Class InterfaceLpnTransferForm3
             Dim parentT As InterfaceLpnTransferMDI = CType(Me.ParentForm, InterfaceLpnTransferMDI)
             parentT.BtnBack.Enabled = True
             parentT.BtnNext.Enabled = True
-            ' The button is shown only if a .bad file existed after the load.
+            ' The button is shown and enabled only if a .bad file existed after the load.
             BtnViewBadFile.Visible = bad
+            BtnViewBadFile.Enabled = bad
 
 
         Catch ex As Exception

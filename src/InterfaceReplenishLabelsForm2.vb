@@ -35,7 +35,7 @@ Public Class InterfaceReplenishLabelsForm2
         ctx = _ctx
 
         ' Other file types load nothing, so t stays as it was.
-        If parametros("tipoArchivo") = "xls" Or parametros("tipoArchivo") = "xlsx" Then
+        If LCase(parametros("tipoArchivo")) = "xls" Or LCase(parametros("tipoArchivo")) = "xlsx" Then
             loadRangeFromXls(parametros("archivo"), parametros("hoja"), parametros("tipoArchivo"))
         End If
 

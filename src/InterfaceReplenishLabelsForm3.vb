@@ -227,6 +227,7 @@ Public Class InterfaceReplenishLabelsForm3
             MdI.BtnBack.Enabled = True
             MdI.BtnNext.Enabled = True
             BtnViewBadFile.Visible = bad
+            BtnViewBadFile.Enabled = bad
 
         Catch ex As Exception
             Throw

@@ -70,8 +70,8 @@ Public Class QueryInventoiresCycleCountingForm
     End Sub
 
     ''' <summary>
-    ''' Removes the custom entries added on the previous opening before adding new ones, so they
-    ''' don't pile up each time the menu opens. Every top-level item must be a ToolStripMenuItem or
+    ''' Removes the custom entries from the menu's dropdowns before it opens (a cycle count has no
+    ''' numbered counts, so none are added). Every top-level item must be a ToolStripMenuItem or
     ''' the cast throws.
     ''' </summary>
     Private Sub DatagridControlCCL1_DalvodexAbriendoMenu(sender As Object, e As CancelEventArgs, Row As DataRow) Handles DatagridControlCCL1.CCLAbriendoMenu
@@ -89,14 +89,6 @@ Public Class QueryInventoiresCycleCountingForm
                     j = j - 1
                 Next
             Next
-
-            ' Adds one entry per count under "tareas". A value of 3 adds conteo_1 to conteo_3,
-            ' labelled "Conteo 1" to "Conteo 3". A value of 0 or less adds nothing.
-            If CInt(Row("INVT_COUNTS")) > 0 Then
-                For f As Integer = 1 To CInt(Row("INVT_COUNTS"))
-                    DatagridControlCCL1.AgregarItemMenu("tareas", "conteo_" & f, "Conteo " & f, My.Resources.BtnSearch_Image, False)
-                Next
-            End If
 
         Catch ex As Exception
             CCLUtilidades.ShowError(ex)
@@ -166,7 +158,7 @@ Public Class QueryInventoiresCycleCountingForm
                 service.TmtInventoriesCycleCountingGetListCount(TxtName.Text,
                                                                 ctx.Owner.OWN_ID,
                                                                 ctx.Depot.DPT_ID,
-                                                 Nothing, Nothing, Nothing, Nothing, Nothing))
+                                                 cmbTipoConteo.SelectedValue, Nothing, Nothing, Nothing, CmbEstadoTareas.SelectedValue))
 
 
         Catch ex As Exception
@@ -252,7 +244,7 @@ Public Class QueryInventoiresCycleCountingForm
             Dim lst As New Generic.List(Of VIN_CYCLE_COUNTING_TYPES_VO1)
             Dim SinRegistros As New VIN_CYCLE_COUNTING_TYPES_VO1
             SinRegistros.CCTT_ID = 0
-            SinRegistros.CCTT_NAME = "-"
+            SinRegistros.CCTT_DESCRIPTION = "-"
             lst.Add(SinRegistros)
 
             lst.AddRange(service.GetListCountingTypes())

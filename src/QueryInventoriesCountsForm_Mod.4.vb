@@ -67,13 +67,13 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
     ''' <summary>
     ''' The inventory's result in figures (lines and units expected, lines and units of the last
-    ''' count), all on one page.
+    ''' count), all on one page. The rows are read untracked, so a reload shows the current figures.
     ''' </summary>
     Public Sub LoadDatosInventarioResultado(ByVal Initialize As Boolean)
         Try
             If Not Initialize Or Me.DatagridControlCCLInventarioResultado.CCLDatos.Datos.Count = 0 Then
                 Dim InvtId As Long = _Row("INVT_ID")
-                Me.InventoryResultKpi_VO1 = Me.Context.VIN_INVENTORY_RESULTKPI_VO1.Where(Function(o) o.INVT_ID = InvtId).ToList()
+                Me.InventoryResultKpi_VO1 = Me.Context.VIN_INVENTORY_RESULTKPI_VO1.AsNoTracking().Where(Function(o) o.INVT_ID = InvtId).ToList()
                 Me.DatagridControlCCLInventarioResultado.DataSource(Of VIN_INVENTORY_RESULTKPI_VO1)(Me.InventoryResultKpi_VO1, Me.InventoryResultKpi_VO1.Count)
             End If
         Catch ex As Exception

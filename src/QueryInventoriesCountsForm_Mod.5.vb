@@ -392,7 +392,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                             ' The copy is scoped to this inventory and to the current owner and
                             ' depot. The grid is reloaded only if the copy succeeds.
                             inventariesDAO.InventoryCopy(_Row("INVT_ID"), ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, ctx.UserName)
-                            LoadDatosInventario(True)
+                            LoadDatosInventario(False)
                         Catch ex As Exception
                             Throw ex
                         Finally

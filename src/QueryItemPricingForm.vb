@@ -121,7 +121,6 @@ Public Class QueryItemPricingForm
     ''' Metodo que carga los datos de la Busqueda
     ''' </summary>
     Sub LoadDatos(Initialize As Boolean) Implements CCLControls.CCLIDatagridControl.LoadDatos
-        Dim Date_ As Date
         Dim DateToSearch As Nullable(Of Date)
 
         Try
@@ -130,14 +129,14 @@ Public Class QueryItemPricingForm
             Me.BtnSearch.Enabled = False
             Cursor.Current = Cursors.WaitCursor
 
-            Date_ = Util.CTypeDateString(Me.TxtDate.Text, Nothing)
+            DateToSearch = Util.CTypeDateString(Me.TxtDate.Text, Nothing)
 
             ''LOAD DATA
-            DatagridControlCCL1.DataSource(service.TmtItemPricingGetList(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, Nothing, DateToSearch, Nothing, Nothing, Nothing,
+            DatagridControlCCL1.DataSource(service.TmtItemPricingGetList(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, TxtDescription.Text, DateToSearch, CmbState.SelectedValue, TxtNote.Text, Nothing,
                                                                          DatagridControlCCL1.CCLPaginacionRegistroInicial(Initialize),
                                                                          DatagridControlCCL1.CCLPaginacionCantidadRegistros,
                                                                          DatagridControlCCL1.CCLOrdenamiento("")),
-                                           service.TmtItemPricingGetListCount(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, Nothing, DateToSearch, Nothing, Nothing, Nothing))
+                                           service.TmtItemPricingGetListCount(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, TxtDescription.Text, DateToSearch, CmbState.SelectedValue, TxtNote.Text, Nothing))
         Catch ex As Exception
             CCLControls.CCLUtilidades.ShowError(ex)
         Finally

@@ -296,7 +296,7 @@ Public Class QueryLpniItemsForm_Mod
             ' Each label string is written to its own file, with the tick count making the name
             ' unique, and that file is sent to the printer named in PRT_NAME.
             For Each ZPL As String In service.GetInventoryLabels(ctx.Owner.OWN_ID, ctx.Depot.DPT_ID, LpnItemId)
-                Dim printFile1 As String = System.IO.Directory.GetCurrentDirectory & "tmpdplfile" & Now.Ticks & ".dat"
+                Dim printFile1 As String = System.IO.Path.Combine(System.IO.Directory.GetCurrentDirectory, "tmpdplfile" & Now.Ticks & ".dat")
                 Debug.WriteLine(printFile1)
                 Using sw As IO.StreamWriter = IO.File.CreateText(printFile1)
                     sw.Write(ZPL)

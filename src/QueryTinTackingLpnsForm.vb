@@ -213,8 +213,9 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
                     ' Every fragment appended above ends with a comma, so the last character is
                     ' dropped. With Inputs and Outputs checked the list is "'IIB', 'INB',
                     ' 'IST','OUB', 'OST'". Settings repeats 'IST' and 'OST', so combined boxes can
-                    ' put the same code in the list twice.
-                    listaStates = listaStates.Substring(0, listaStates.Length - 1)
+                    ' put the same code in the list twice. With no box checked the list stays
+                    ' Nothing, so every movement type is shown, as with All.
+                    If listaStates IsNot Nothing Then listaStates = listaStates.Substring(0, listaStates.Length - 1)
                 End If
 
                 ' Starts at 0 and is handed to DataSource together with the returned table.

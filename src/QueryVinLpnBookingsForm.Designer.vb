@@ -79,7 +79,7 @@ Partial Class QueryVinLpnBookingsForm
         Me.Panel2.Location = New System.Drawing.Point(0, 0)
         Me.Panel2.Margin = New System.Windows.Forms.Padding(0)
         Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(980, 32)
+        Me.Panel2.Size = New System.Drawing.Size(1060, 32)
         Me.Panel2.TabIndex = 23
         '
         'LblTitle
@@ -102,14 +102,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.PanelHeader.Location = New System.Drawing.Point(0, 32)
         Me.PanelHeader.Name = "PanelHeader"
         Me.PanelHeader.Padding = New System.Windows.Forms.Padding(4, 4, 4, 0)
-        Me.PanelHeader.Size = New System.Drawing.Size(980, 172)
+        Me.PanelHeader.Size = New System.Drawing.Size(1060, 172)
         Me.PanelHeader.TabIndex = 24
         '
         'GrpDates
         '
         Me.GrpDates.Controls.Add(Me.TableLayoutPanel3)
         Me.GrpDates.Controls.Add(Me.ChkDates)
-        Me.GrpDates.Location = New System.Drawing.Point(706, 1)
+        Me.GrpDates.Location = New System.Drawing.Point(792, 1)
         Me.GrpDates.Name = "GrpDates"
         Me.GrpDates.Size = New System.Drawing.Size(262, 97)
         Me.GrpDates.TabIndex = 20
@@ -189,14 +189,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.Panel1.Location = New System.Drawing.Point(4, 142)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Padding = New System.Windows.Forms.Padding(0, 0, 8, 0)
-        Me.Panel1.Size = New System.Drawing.Size(972, 30)
+        Me.Panel1.Size = New System.Drawing.Size(1052, 30)
         Me.Panel1.TabIndex = 3
         '
         'BtnSearch
         '
         Me.BtnSearch.Dock = System.Windows.Forms.DockStyle.Right
         Me.BtnSearch.Image = My.Resources.Resources.BtnSearch_Image
-        Me.BtnSearch.Location = New System.Drawing.Point(882, 0)
+        Me.BtnSearch.Location = New System.Drawing.Point(962, 0)
         Me.BtnSearch.Name = "BtnSearch"
         Me.BtnSearch.Size = New System.Drawing.Size(82, 30)
         Me.BtnSearch.TabIndex = 7
@@ -207,11 +207,11 @@ Partial Class QueryVinLpnBookingsForm
         'TableLayoutPanel1
         '
         Me.TableLayoutPanel1.ColumnCount = 6
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 100.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 100.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 100.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 130.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.LblSku, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.TxtSku, 1, 0)
@@ -249,7 +249,7 @@ Partial Class QueryVinLpnBookingsForm
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 27.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 27.0!))
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 27.0!))
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(690, 135)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(780, 135)
         Me.TableLayoutPanel1.TabIndex = 4
         '
         'LblSku
@@ -257,14 +257,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.LblSku.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LblSku.Location = New System.Drawing.Point(3, 0)
         Me.LblSku.Name = "LblSku"
-        Me.LblSku.Size = New System.Drawing.Size(94, 27)
+        Me.LblSku.Size = New System.Drawing.Size(124, 27)
         Me.LblSku.TabIndex = 31
         Me.LblSku.Text = "SKU"
         Me.LblSku.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtSku
         '
-        Me.TxtSku.Location = New System.Drawing.Point(103, 3)
+        Me.TxtSku.Location = New System.Drawing.Point(133, 3)
         Me.TxtSku.Name = "TxtSku"
         Me.TxtSku.Size = New System.Drawing.Size(124, 20)
         Me.TxtSku.TabIndex = 1
@@ -272,16 +272,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblDescription
         '
         Me.LblDescription.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblDescription.Location = New System.Drawing.Point(233, 0)
+        Me.LblDescription.Location = New System.Drawing.Point(263, 0)
         Me.LblDescription.Name = "LblDescription"
-        Me.LblDescription.Size = New System.Drawing.Size(94, 27)
+        Me.LblDescription.Size = New System.Drawing.Size(124, 27)
         Me.LblDescription.TabIndex = 32
         Me.LblDescription.Text = "DESCRIPTION"
         Me.LblDescription.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtDescription
         '
-        Me.TxtDescription.Location = New System.Drawing.Point(333, 3)
+        Me.TxtDescription.Location = New System.Drawing.Point(393, 3)
         Me.TxtDescription.Name = "TxtDescription"
         Me.TxtDescription.Size = New System.Drawing.Size(124, 20)
         Me.TxtDescription.TabIndex = 2
@@ -289,16 +289,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblLpn
         '
         Me.LblLpn.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblLpn.Location = New System.Drawing.Point(463, 0)
+        Me.LblLpn.Location = New System.Drawing.Point(523, 0)
         Me.LblLpn.Name = "LblLpn"
-        Me.LblLpn.Size = New System.Drawing.Size(94, 27)
+        Me.LblLpn.Size = New System.Drawing.Size(124, 27)
         Me.LblLpn.TabIndex = 33
         Me.LblLpn.Text = "LPN"
         Me.LblLpn.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtLpn
         '
-        Me.TxtLpn.Location = New System.Drawing.Point(563, 3)
+        Me.TxtLpn.Location = New System.Drawing.Point(653, 3)
         Me.TxtLpn.Name = "TxtLpn"
         Me.TxtLpn.Size = New System.Drawing.Size(124, 20)
         Me.TxtLpn.TabIndex = 3
@@ -308,14 +308,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.LblOrder.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LblOrder.Location = New System.Drawing.Point(3, 27)
         Me.LblOrder.Name = "LblOrder"
-        Me.LblOrder.Size = New System.Drawing.Size(94, 27)
+        Me.LblOrder.Size = New System.Drawing.Size(124, 27)
         Me.LblOrder.TabIndex = 34
         Me.LblOrder.Text = "Pedido"
         Me.LblOrder.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtOrder
         '
-        Me.TxtOrder.Location = New System.Drawing.Point(103, 30)
+        Me.TxtOrder.Location = New System.Drawing.Point(133, 30)
         Me.TxtOrder.Name = "TxtOrder"
         Me.TxtOrder.Size = New System.Drawing.Size(124, 20)
         Me.TxtOrder.TabIndex = 4
@@ -323,16 +323,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblOrder2
         '
         Me.LblOrder2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblOrder2.Location = New System.Drawing.Point(233, 27)
+        Me.LblOrder2.Location = New System.Drawing.Point(263, 27)
         Me.LblOrder2.Name = "LblOrder2"
-        Me.LblOrder2.Size = New System.Drawing.Size(94, 27)
+        Me.LblOrder2.Size = New System.Drawing.Size(124, 27)
         Me.LblOrder2.TabIndex = 35
         Me.LblOrder2.Text = "Pedido 2"
         Me.LblOrder2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtOrder2
         '
-        Me.TxtOrder2.Location = New System.Drawing.Point(333, 30)
+        Me.TxtOrder2.Location = New System.Drawing.Point(393, 30)
         Me.TxtOrder2.Name = "TxtOrder2"
         Me.TxtOrder2.Size = New System.Drawing.Size(124, 20)
         Me.TxtOrder2.TabIndex = 5
@@ -340,16 +340,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblPurchaseOrder
         '
         Me.LblPurchaseOrder.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblPurchaseOrder.Location = New System.Drawing.Point(463, 27)
+        Me.LblPurchaseOrder.Location = New System.Drawing.Point(523, 27)
         Me.LblPurchaseOrder.Name = "LblPurchaseOrder"
-        Me.LblPurchaseOrder.Size = New System.Drawing.Size(94, 27)
+        Me.LblPurchaseOrder.Size = New System.Drawing.Size(124, 27)
         Me.LblPurchaseOrder.TabIndex = 36
         Me.LblPurchaseOrder.Text = "Orden de compra"
         Me.LblPurchaseOrder.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtPurchaseOrder
         '
-        Me.TxtPurchaseOrder.Location = New System.Drawing.Point(563, 30)
+        Me.TxtPurchaseOrder.Location = New System.Drawing.Point(653, 30)
         Me.TxtPurchaseOrder.Name = "TxtPurchaseOrder"
         Me.TxtPurchaseOrder.Size = New System.Drawing.Size(124, 20)
         Me.TxtPurchaseOrder.TabIndex = 6
@@ -359,14 +359,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.LblInvoice.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LblInvoice.Location = New System.Drawing.Point(3, 54)
         Me.LblInvoice.Name = "LblInvoice"
-        Me.LblInvoice.Size = New System.Drawing.Size(94, 27)
+        Me.LblInvoice.Size = New System.Drawing.Size(124, 27)
         Me.LblInvoice.TabIndex = 37
         Me.LblInvoice.Text = "Factura"
         Me.LblInvoice.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtInvoice
         '
-        Me.TxtInvoice.Location = New System.Drawing.Point(103, 57)
+        Me.TxtInvoice.Location = New System.Drawing.Point(133, 57)
         Me.TxtInvoice.Name = "TxtInvoice"
         Me.TxtInvoice.Size = New System.Drawing.Size(124, 20)
         Me.TxtInvoice.TabIndex = 7
@@ -374,16 +374,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblTrackingNumber
         '
         Me.LblTrackingNumber.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblTrackingNumber.Location = New System.Drawing.Point(233, 54)
+        Me.LblTrackingNumber.Location = New System.Drawing.Point(263, 54)
         Me.LblTrackingNumber.Name = "LblTrackingNumber"
-        Me.LblTrackingNumber.Size = New System.Drawing.Size(94, 27)
+        Me.LblTrackingNumber.Size = New System.Drawing.Size(124, 27)
         Me.LblTrackingNumber.TabIndex = 38
         Me.LblTrackingNumber.Text = "Guía"
         Me.LblTrackingNumber.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtTrackingNumber
         '
-        Me.TxtTrackingNumber.Location = New System.Drawing.Point(333, 57)
+        Me.TxtTrackingNumber.Location = New System.Drawing.Point(393, 57)
         Me.TxtTrackingNumber.Name = "TxtTrackingNumber"
         Me.TxtTrackingNumber.Size = New System.Drawing.Size(124, 20)
         Me.TxtTrackingNumber.TabIndex = 8
@@ -391,16 +391,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblQty
         '
         Me.LblQty.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblQty.Location = New System.Drawing.Point(463, 54)
+        Me.LblQty.Location = New System.Drawing.Point(523, 54)
         Me.LblQty.Name = "LblQty"
-        Me.LblQty.Size = New System.Drawing.Size(94, 27)
+        Me.LblQty.Size = New System.Drawing.Size(124, 27)
         Me.LblQty.TabIndex = 39
         Me.LblQty.Text = "QTY"
         Me.LblQty.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtQty
         '
-        Me.TxtQty.Location = New System.Drawing.Point(563, 57)
+        Me.TxtQty.Location = New System.Drawing.Point(653, 57)
         Me.TxtQty.Name = "TxtQty"
         Me.TxtQty.Size = New System.Drawing.Size(124, 20)
         Me.TxtQty.TabIndex = 9
@@ -410,14 +410,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.LblUom.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LblUom.Location = New System.Drawing.Point(3, 81)
         Me.LblUom.Name = "LblUom"
-        Me.LblUom.Size = New System.Drawing.Size(94, 27)
+        Me.LblUom.Size = New System.Drawing.Size(124, 27)
         Me.LblUom.TabIndex = 40
         Me.LblUom.Text = "UOM"
         Me.LblUom.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtUom
         '
-        Me.TxtUom.Location = New System.Drawing.Point(103, 84)
+        Me.TxtUom.Location = New System.Drawing.Point(133, 84)
         Me.TxtUom.Name = "TxtUom"
         Me.TxtUom.Size = New System.Drawing.Size(124, 20)
         Me.TxtUom.TabIndex = 10
@@ -425,16 +425,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblLot
         '
         Me.LblLot.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblLot.Location = New System.Drawing.Point(233, 81)
+        Me.LblLot.Location = New System.Drawing.Point(263, 81)
         Me.LblLot.Name = "LblLot"
-        Me.LblLot.Size = New System.Drawing.Size(94, 27)
+        Me.LblLot.Size = New System.Drawing.Size(124, 27)
         Me.LblLot.TabIndex = 41
         Me.LblLot.Text = "LOT"
         Me.LblLot.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtLot
         '
-        Me.TxtLot.Location = New System.Drawing.Point(333, 84)
+        Me.TxtLot.Location = New System.Drawing.Point(393, 84)
         Me.TxtLot.Name = "TxtLot"
         Me.TxtLot.Size = New System.Drawing.Size(124, 20)
         Me.TxtLot.TabIndex = 11
@@ -442,9 +442,9 @@ Partial Class QueryVinLpnBookingsForm
         'LblExpiryDate
         '
         Me.LblExpiryDate.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblExpiryDate.Location = New System.Drawing.Point(463, 81)
+        Me.LblExpiryDate.Location = New System.Drawing.Point(523, 81)
         Me.LblExpiryDate.Name = "LblExpiryDate"
-        Me.LblExpiryDate.Size = New System.Drawing.Size(94, 27)
+        Me.LblExpiryDate.Size = New System.Drawing.Size(124, 27)
         Me.LblExpiryDate.TabIndex = 42
         Me.LblExpiryDate.Text = "EXPIRY_DATE"
         Me.LblExpiryDate.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -452,7 +452,7 @@ Partial Class QueryVinLpnBookingsForm
         'DtpExpiryDate
         '
         Me.DtpExpiryDate.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
-        Me.DtpExpiryDate.Location = New System.Drawing.Point(563, 84)
+        Me.DtpExpiryDate.Location = New System.Drawing.Point(653, 84)
         Me.DtpExpiryDate.Name = "DtpExpiryDate"
         Me.DtpExpiryDate.ShowCheckBox = True
         Me.DtpExpiryDate.Checked = False
@@ -464,14 +464,14 @@ Partial Class QueryVinLpnBookingsForm
         Me.LblRule.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LblRule.Location = New System.Drawing.Point(3, 108)
         Me.LblRule.Name = "LblRule"
-        Me.LblRule.Size = New System.Drawing.Size(94, 27)
+        Me.LblRule.Size = New System.Drawing.Size(124, 27)
         Me.LblRule.TabIndex = 43
         Me.LblRule.Text = "Regla"
         Me.LblRule.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtRule
         '
-        Me.TxtRule.Location = New System.Drawing.Point(103, 111)
+        Me.TxtRule.Location = New System.Drawing.Point(133, 111)
         Me.TxtRule.Name = "TxtRule"
         Me.TxtRule.Size = New System.Drawing.Size(124, 20)
         Me.TxtRule.TabIndex = 13
@@ -479,16 +479,16 @@ Partial Class QueryVinLpnBookingsForm
         'LblState
         '
         Me.LblState.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.LblState.Location = New System.Drawing.Point(233, 108)
+        Me.LblState.Location = New System.Drawing.Point(263, 108)
         Me.LblState.Name = "LblState"
-        Me.LblState.Size = New System.Drawing.Size(94, 27)
+        Me.LblState.Size = New System.Drawing.Size(124, 27)
         Me.LblState.TabIndex = 44
         Me.LblState.Text = "STATE"
         Me.LblState.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'TxtState
         '
-        Me.TxtState.Location = New System.Drawing.Point(333, 111)
+        Me.TxtState.Location = New System.Drawing.Point(393, 111)
         Me.TxtState.Name = "TxtState"
         Me.TxtState.Size = New System.Drawing.Size(124, 20)
         Me.TxtState.TabIndex = 14
@@ -538,7 +538,7 @@ Partial Class QueryVinLpnBookingsForm
         Me.DatagridControlCCL1.CCLVerColumnasCantidadMaxima = 10
         Me.DatagridControlCCL1.CCLverColumnasVisualizarTodas = True
         Me.DatagridControlCCL1.CCLVisualizarArchivoDeExcel = True
-        Me.DatagridControlCCL1.Size = New System.Drawing.Size(980, 246)
+        Me.DatagridControlCCL1.Size = New System.Drawing.Size(1060, 246)
         Me.DatagridControlCCL1.TabIndex = 25
         Me.DatagridControlCCL1.TipoModificacionActual = CCLControls.CCLDatagridControl.TipoDeModificacionActual.SoloLectura
         '
@@ -546,7 +546,7 @@ Partial Class QueryVinLpnBookingsForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(980, 450)
+        Me.ClientSize = New System.Drawing.Size(1060, 450)
         Me.Controls.Add(Me.DatagridControlCCL1)
         Me.Controls.Add(Me.PanelHeader)
         Me.Controls.Add(Me.Panel2)

@@ -68,9 +68,10 @@ Public Class TinLpnSettingsLinesDao
             o.LSL_VERSION = 1
             o.LSL_DELETED = "N"
 
-            ' This only adds the line to the context. The row is written when the context is
-            ' saved.
+            ' The row is written at once, so a line the grid shows is kept even when the form
+            ' is closed without Save.
             Me.Context.TIN_LPN_SETTINGSLINES.Add(o)
+            Me.Context.SaveChanges()
 
             Return o
         Catch ex As Exception
@@ -118,7 +119,7 @@ Public Class TinLpnSettingsLinesDao
                 Throw New Exception(p_msg.Value)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

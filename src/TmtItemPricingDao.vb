@@ -17,8 +17,14 @@ Public Class TmtItemPricingDao
                         ItrpLines As Long, _
                         Skip As Long, Take As Long, SortExpression As String) As List(Of VMT_ITEM_PRICING_VO1)
         Try
+            ' An empty text, no state or no date drops that condition; a date matches the whole day.
+            Dim Day As Date = ItrpDate.GetValueOrDefault.Date, NextDay As Date = Day.AddDays(1)
             Dim query = (From o In Context.VMT_ITEM_PRICING_VO1
-                          Where (o.ITPR_OWNER_ID = ItrpOwnerId Or o.ITPR_DEPOT_ID = ItrpDepotId)
+                          Where (o.ITPR_OWNER_ID = ItrpOwnerId And o.ITPR_DEPOT_ID = ItrpDepotId) _
+                          And (String.IsNullOrEmpty(ItprDescription) Or o.ITPR_DESCRIPTION.Contains(ItprDescription)) _
+                          And (String.IsNullOrEmpty(ItrpNotes) Or o.ITPR_NOTES.Contains(ItrpNotes)) _
+                          And (String.IsNullOrEmpty(ItrpState) Or o.ITPR_STATE = ItrpState) _
+                          And (Day = Nothing Or (o.ITPR_DATE >= Day And o.ITPR_DATE < NextDay))
                          Select o)
 
             ' Sorting comes before paging. Entity Framework accepts Skip only on an ordered query,
@@ -47,8 +53,13 @@ Public Class TmtItemPricingDao
 
         Try
             ' This filter matches GetList, so the count equals the unpaged list length.
+            Dim Day As Date = ItrpDate.GetValueOrDefault.Date, NextDay As Date = Day.AddDays(1)
             Dim query = (From o In Context.VMT_ITEM_PRICING_VO1
-                          Where (o.ITPR_OWNER_ID = ItrpOwnerId Or o.ITPR_DEPOT_ID = ItrpDepotId)
+                          Where (o.ITPR_OWNER_ID = ItrpOwnerId And o.ITPR_DEPOT_ID = ItrpDepotId) _
+                          And (String.IsNullOrEmpty(ItprDescription) Or o.ITPR_DESCRIPTION.Contains(ItprDescription)) _
+                          And (String.IsNullOrEmpty(ItrpNotes) Or o.ITPR_NOTES.Contains(ItrpNotes)) _
+                          And (String.IsNullOrEmpty(ItrpState) Or o.ITPR_STATE = ItrpState) _
+                          And (Day = Nothing Or (o.ITPR_DATE >= Day And o.ITPR_DATE < NextDay))
                          Select o)
 
             Return query.Count

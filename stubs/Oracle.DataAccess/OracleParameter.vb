@@ -151,6 +151,8 @@ Namespace Oracle.DataAccess.Client
             ElseIf _dbType.HasValue AndAlso _dbType.Value <> DbType.Object Then
                 p.DbType = _dbType.Value
             End If
+            ' Oracle keeps an empty string as NULL.
+            If TypeOf v Is String AndAlso CStr(v).Length = 0 Then v = DBNull.Value
             p.Value = v
             Return p
         End Function
