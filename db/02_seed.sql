@@ -116,8 +116,8 @@ INSERT INTO TMT_REASONS (RSN_CODE, RSN_NAME, RSN_DIRECTION) VALUES
 
 -- Inventories: types, counting types, ways to close.
 INSERT INTO TIN_INVENTORY_TYPES (IVTP_ID, IVTP_CODE, IVTP_DESCRIPTION) VALUES
-(1, 'CI', 'Inventario fisico'),
-(2, 'WI', 'Inventario fisico sin ubicacion');
+(1, 'INVTLOC', 'Inventario por ubicacion'),
+(2, 'INVTSKU', 'Inventario por producto');
 
 INSERT INTO TIN_CYCLE_COUNTING_TYPES (CCTT_ID, CCTT_NAME, CCTT_DESCRIPTION) VALUES
 (1, 'UBICACION', 'Conteo por ubicacion'),
