@@ -143,7 +143,9 @@ Public Class FindTmtItemsForm_Mod
     End Sub
 
     Private Sub ShowList()
+        ' A new data source makes new columns, so they are styled again.
         DgvAddedItem.DataSource = l.ToArray()
+        ApplyCustomStyleDG2()
         Using rm As New Resources.ResXResourceSet(My.Resources.langFile)
             TlsAddToList.Text = rm.GetString("AppRowCountLbl") & CStr(DgvAddedItem.RowCount)
         End Using

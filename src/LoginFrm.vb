@@ -176,7 +176,7 @@ Public Class LoginFrm
 
         ' Any close other than a successful login ends the whole application, including the
         ' title-bar close button and Exit.
-        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then
+        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
 

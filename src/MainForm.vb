@@ -152,7 +152,7 @@ Public Class MainForm
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
         Finally
-            Application.Exit()
+            If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
         End Try
 
     End Sub

@@ -17,13 +17,13 @@ Public Class TmtItemsDao
         Dim Sku2U As String = If(Sku2, "").ToUpper
         Return From o In Context.VMT_ITEMS_VO1
                Where o.MAI_OWNER_ID = OwnerId _
-               And (o.MAI_SKU.ToUpper.Contains(SkuU) Or SkuU = "") _
-               And (o.MAI_DESCRIPTION.ToUpper.Contains(DescriptionU) Or DescriptionU = "") _
+               And (o.MAI_SKU.ToUpper.Contains(SkuU) Or String.IsNullOrEmpty(SkuU)) _
+               And (o.MAI_DESCRIPTION.ToUpper.Contains(DescriptionU) Or String.IsNullOrEmpty(DescriptionU)) _
                And (o.MAI_ITEMTYPE_ID = ItemTypeId Or ItemTypeId = 0) _
                And (o.MAI_CATEGORY_ID = ItemCategories Or ItemCategories = 0) _
-               And (o.GTIN_13.ToUpper.Contains(Ean13U) Or Ean13U = "") _
+               And (o.GTIN_13.ToUpper.Contains(Ean13U) Or String.IsNullOrEmpty(Ean13U)) _
                And (o.MAI_PRICE = Price Or Price = 0) _
-               And (o.MAI_SKU2.ToUpper.Contains(Sku2U) Or Sku2U = "")
+               And (o.MAI_SKU2.ToUpper.Contains(Sku2U) Or String.IsNullOrEmpty(Sku2U))
                Select o
     End Function
 

@@ -15,7 +15,7 @@ Public Class TobProcessOrdersDao
             Dim UserU As String = If(User, "").ToUpper
             Dim list = From o In Context.VRP_TMCONNECTED_USERS_VO2
                        Where o.LOG_OWNER_ID = OwnerId And o.LOG_DEPOT_ID = DepotId _
-                       And (o.USR_NAME.ToUpper.Contains(UserU) Or UserU = "") _
+                       And (o.USR_NAME.ToUpper.Contains(UserU) Or String.IsNullOrEmpty(UserU)) _
                        And (o.LOG_LOG_TYPE = LogType Or String.IsNullOrEmpty(LogType)) _
                        And (o.TTT_CODE = TaskTypes Or AllTypes)
                        Select o
