@@ -25,6 +25,9 @@ Public Module AppModule
         _HashTables = New ServiceMain().QueryHashTables()
         _MenuFrm = New MainForm(ctx)
         _LoginForm = New LoginFrm(ctx)
+        ' Under Mono, Application.Exit called from the login dialog ends only the dialog's message
+        ' loop; this ends the main loop too once the main window is gone.
+        AddHandler _MenuFrm.Disposed, Sub() Application.ExitThread()
         Application.Run(_MenuFrm)
     End Sub
 

@@ -46,11 +46,14 @@ Namespace Microsoft.Reporting.WinForms
             Next
         End Sub
 
+        Friend Event Refreshed As EventHandler
+
         ''' <summary>
-        ''' The report is drawn from its data sources and parameters every time it is rendered or shown,
-        ''' so nothing is held that would need refreshing.
+        ''' The report is drawn from its data sources and parameters every time it is rendered or shown;
+        ''' the viewer that shows it draws it again.
         ''' </summary>
         Public Sub Refresh()
+            RaiseEvent Refreshed(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>

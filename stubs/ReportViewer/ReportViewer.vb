@@ -18,6 +18,7 @@ Namespace Microsoft.Reporting.WinForms
             toolbar.Items.Add(export)
             Controls.Add(pagesPanel)
             Controls.Add(toolbar)
+            AddHandler LocalReport.Refreshed, Sub() RefreshReport()
         End Sub
 
         Public ReadOnly Property LocalReport As New LocalReport()
