@@ -26,9 +26,16 @@ Public Module AppModule
         _MenuFrm = New MainForm(ctx)
         _LoginForm = New LoginFrm(ctx)
         ' Under Mono, Application.Exit called from the login dialog ends only the dialog's message
-        ' loop; this ends the main loop too once the main window is gone.
-        AddHandler _MenuFrm.Disposed, Sub() Application.ExitThread()
-        Application.Run(_MenuFrm)
+        ' loop, and the main loop goes on waiting for a main window that is gone. Once it is
+        ' disposed, a timer tick ends the main loop (a tick taken by the dialog's loop does nothing).
+        Dim context As New ApplicationContext(_MenuFrm)
+        Dim ending As New Timer With {.Interval = 100}
+        AddHandler ending.Tick, Sub() context.ExitThread()
+        AddHandler _MenuFrm.Disposed, Sub()
+                                          context.MainForm = Nothing
+                                          ending.Start()
+                                      End Sub
+        Application.Run(context)
     End Sub
 
     ''' <summary>
