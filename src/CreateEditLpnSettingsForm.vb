@@ -53,7 +53,6 @@ Public Class CreateEditLpnSettingsForm
                 DatagridControlCCL.CCLBotonAgregar.Enabled = False
                 DatagridControlCCL.CCLBotonEditar.Enabled = False
                 DatagridControlCCL.CCLBotonEliminar.Enabled = False
-                DatagridControlCCL.CCLToolBarr.Items("btnLpnSettingsImport").Enabled = False
             Else
                 LoadDatos(True)
             End If
@@ -75,6 +74,8 @@ Public Class CreateEditLpnSettingsForm
 
             If action = Util.ActionForm.CREATE Then
                 CreateObject()
+                ' Nothing can be imported before the header is saved (see BtnSave_Click).
+                DatagridControlCCL.CCLToolBarr.Items("btnLpnSettingsImport").Enabled = False
                 ' The next header number is drawn when the form opens. It is shown as the code
                 ' and, after documentType, as the document: 42 gives "NA-42".
                 Dim Consecutive_concepts As Long = service.TinLpnSettingsSequence()

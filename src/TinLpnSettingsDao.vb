@@ -23,7 +23,7 @@ Public Class TinLpnSettingsDao
             ' Owner and depot must match exactly here. A Nothing string filter or an unset Date
             ' (its default value) drops that condition.
             Dim list = (From o In Context.VIN_LPN_SETTINGS_VO1 Where o.LST_OWNER_ID = LstOwnerId And o.LST_DEPOT_ID = LstDepotId _
-                            And (o.LST_DOCUMENT = LstDocument Or LstDocument Is Nothing) And (o.LST_NOTES = LstNotes Or LstNotes Is Nothing) _
+                            And (o.LST_DOCUMENT = LstDocument Or String.IsNullOrEmpty(LstDocument)) And (o.LST_NOTES = LstNotes Or String.IsNullOrEmpty(LstNotes)) _
                             And (o.LST_DATE = LstDate Or LstDate = Nothing) _
                             And (o.LST_STATE = LstState Or LstState Is Nothing)
                         Select o)
@@ -62,7 +62,7 @@ Public Class TinLpnSettingsDao
             ' An owner or depot of 0 drops that condition here, the same as a Nothing string or an
             ' unset date.
             Dim list = (From o In Context.VIN_LPN_SETTINGS_VO1 Where (o.LST_OWNER_ID = LstOwnerId Or LstOwnerId = 0) And (o.LST_DEPOT_ID = LstDepotId Or LstDepotId = 0) _
-                            And (o.LST_DOCUMENT = LstDocument Or LstDocument Is Nothing) And (o.LST_NOTES = LstNotes Or LstNotes Is Nothing) _
+                            And (o.LST_DOCUMENT = LstDocument Or String.IsNullOrEmpty(LstDocument)) And (o.LST_NOTES = LstNotes Or String.IsNullOrEmpty(LstNotes)) _
                             And (o.LST_DATE = LstDate Or LstDate = Nothing) _
                             And (o.LST_STATE = LstState Or LstState Is Nothing)
                         Select o)

@@ -221,7 +221,7 @@ Partial Public Class CCLDatagridControl
     Private ReadOnly _btnActualizar As New ToolStripButton("Actualizar") With {.Name = "CCLActualizar"}
     Private ReadOnly _btnPrimero As New ToolStripButton("|<") With {.Name = "CCLPrimero", .ToolTipText = "Primera página"}
     Private ReadOnly _btnAnterior As New ToolStripButton("<") With {.Name = "CCLAnterior", .ToolTipText = "Página anterior"}
-    Private ReadOnly _txtPosicion As New ToolStripTextBox() With {.Name = "CCLPosicion", .ReadOnly = True, .AutoSize = False, .Width = 90}
+    Private ReadOnly _txtPosicion As New ToolStripTextBox() With {.Name = "CCLPosicion", .ReadOnly = True, .AutoSize = False, .Width = 120}
     Private ReadOnly _lblTotal As New ToolStripLabel() With {.Name = "CCLTotal"}
     Private ReadOnly _btnSiguiente As New ToolStripButton(">") With {.Name = "CCLSiguiente", .ToolTipText = "Página siguiente"}
     Private ReadOnly _btnUltimo As New ToolStripButton(">|") With {.Name = "CCLUltimo", .ToolTipText = "Última página"}

@@ -11,21 +11,6 @@ Public Class InventoryTests
     Private ReadOnly U As String = Guid.NewGuid().ToString("N").Substring(0, 10).ToUpperInvariant()
     Private Const User As String = "developer"
 
-    ''' <summary>Runs one SQL statement with the values as :p0, :p1 ... and gives its first value.</summary>
-    Private Shared Function Db(sql As String, ParamArray values() As Object) As Object
-        Dim text As String = System.Configuration.ConfigurationManager.ConnectionStrings("PRIVEREL.My.MySettings.Report").ConnectionString
-        Using cn As New Oracle.DataAccess.Client.OracleConnection() With {.ConnectionString = text}
-            cn.Open()
-            Using cmd As New Oracle.DataAccess.Client.OracleCommand(sql, cn)
-                cmd.BindByName = True
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.Add("p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     Private Shared Function NewDao() As TmtInventoriesDao
         Return New TmtInventoriesDao(New InventoryContext())
     End Function
@@ -283,6 +268,30 @@ Public Class InventoryTests
         Dim last = Service.SP_SEQUENCE_NEXTVAL("TIN_LPN_SETTINGSLINES_SEQ", 5)
         Assert.Equal(last + 1, CDec(Db("SELECT nextval('tin_lpn_settingslines_seq')")))
         Assert.ThrowsAny(Of Exception)(Sub() Service.SP_SEQUENCE_NEXTVAL("NO_SUCH_SEQ_" & U, 5))
+    End Sub
+
+    <Fact>
+    Public Sub ItemPickersFindItemsWithoutGtinOrSku2()
+        Dim item = NewItem("SKU-" & U)
+        Dim pickers As IServiceMain = Service
+        ' As both pickers send their boxes: empty SKU and SKU2 texts, part of the description, no type.
+        Dim found = pickers.TmtItemsGetFilter(1, 0, 50, "", "producto sku-" & U.ToLower(), 0, Nothing, Nothing, Nothing, "")
+        Assert.Equal(item, found.Single().MAI_ID)
+        Assert.Equal(1L, pickers.TmtItemsGetCountByFilter(1, Sku:="sku-" & U.ToLower(), Description:="", ItemTypeId:=0, Sku2:=""))
+    End Sub
+
+    <Fact>
+    Public Sub CycleCountingListTakesTheCombosTypeAndState()
+        Dim Insert = Function(name As String, type As Long, state As String) CLng(Db("INSERT INTO TIN_CYCLE_COUNTINGS (CYCT_NAME, CYCT_OWNER_ID, CYCT_DEPOT_ID, CYCT_CYCLE_TYPE_ID, CYCT_STATE) VALUES (:p0, 1, 1, :p1, :p2) RETURNING CYCT_ID", name, type, state))
+        Dim a = Insert("CC " & U & " A", 1, "PE")
+        Dim b = Insert("CC " & U & " B", 3, "CO")
+        ' The combos' values: "-" (0 and "") or an entry of the seeded lists the form loads.
+        Dim byLpn = Service.GetListCountingTypes().Single(Function(t) t.CCTT_NAME = "LPN").CCTT_ID
+        Dim done = Service.GetListTaskStates().Single(Function(t) t.TST_NAME = "Completada").TST_CODE
+        Dim Found = Function(type As Object, state As Object) String.Join(",", Service.TmtInventoriesCycleCountingGetList("CC " & U, 1, 1, type, Nothing, Nothing, Nothing, state, 0, 50, "CYCT_ID ASC").Select(Function(c) c.CYCT_ID))
+        Assert.Equal(a & "," & b, Found(0L, ""))
+        Assert.Equal(CStr(b), Found(byLpn, done))
+        Assert.Equal(1, Service.TmtInventoriesCycleCountingGetListCount("CC " & U, 1, 1, 0L, Nothing, Nothing, Nothing, done))
     End Sub
 
 End Class

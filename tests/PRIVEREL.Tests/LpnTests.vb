@@ -8,21 +8,6 @@ Public Class LpnTests
     Private ReadOnly Service As New ServiceMain()
     Private ReadOnly U As String = Guid.NewGuid().ToString("N").Substring(0, 10).ToUpperInvariant()
 
-    ''' <summary>Runs one SQL statement with the values as :p0, :p1 ... and gives its first value.</summary>
-    Private Shared Function Db(sql As String, ParamArray values() As Object) As Object
-        Dim text As String = System.Configuration.ConfigurationManager.ConnectionStrings("PRIVEREL.My.MySettings.Report").ConnectionString
-        Using cn As New Oracle.DataAccess.Client.OracleConnection() With {.ConnectionString = text}
-            cn.Open()
-            Using cmd As New Oracle.DataAccess.Client.OracleCommand(sql, cn)
-                cmd.BindByName = True
-                For i As Integer = 0 To values.Length - 1
-                    cmd.Parameters.Add("p" & i, If(values(i), DBNull.Value))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>An item in units (UN), packed by 12 in boxes (CJ).</summary>
     Private Function NewItem(sku As String) As Long
         Return CLng(Db("INSERT INTO TMT_ITEMS (MAI_OWNER_ID, MAI_SKU, MAI_DESCRIPTION, MAI_ITEMTYPE_ID, MAI_PRICE, MAI_UOM_HANDLING_ID, MAI_UOM_PACKING_ID, MAI_PACKAGING, MAI_UOM_INBOUND_ID, MAI_UOM_OUTBOUND_ID, MAI_QA_STATE_DEFAULT) " &
@@ -162,6 +147,35 @@ Public Class LpnTests
         Assert.Equal(New Date() {#3/9/2024 10:00:00 AM#, #3/5/2024 10:00:00 AM#}, list.Select(Function(b) b.LBK_CREATED_ON).ToArray())
         Assert.Equal(2, Service.VinLpnBookingsGetListCount(1, 1, sku, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 0, Nothing, Nothing, Nothing, Nothing, Nothing,
                                                             #3/2/2024#, #3/9/2024#))
+    End Sub
+
+    <Fact>
+    Public Sub MaterialTransactionsOfTheCheckedReasonsWithinTheDays()
+        Dim item = NewItem("SKU-" & U)
+        Dim lpn = NewLpn(U)
+        Track("INB", #3/1/2024 11:59:00 PM#, lpn, item, 1, 0, lpn)
+        Track("INB", #3/2/2024 8:00:00 AM#, lpn, item, 2, 0, lpn)
+        Track("RLC", #3/2/2024 9:00:00 AM#, lpn, item, 3, lpn, lpn)
+        Track("OUB", #3/3/2024 9:30:00 PM#, lpn, item, 4, lpn, 0)
+        Track("OUB", #3/4/2024#, lpn, item, 5, lpn, 0)
+        ' As the form sends them: the pickers' days (.Date), the LPN box, Inbound and Outbound checked.
+        Dim list = Service.VinLpnMaterialTransactionGetList(1, 1, U, Nothing, Nothing, #3/2/2024#, #3/3/2024#, Nothing,
+                                                            True, False, False, False, True, False, False, False, False, False, False, False, False, False, False,
+                                                            0, 50, "TRL_DATE_TRACKING DESC")
+        Assert.Equal("OUB:4,INB:2", String.Join(",", list.Select(Function(t) t.TRL_REASON & ":" & t.TRL_QTY.ToString("0"))))
+        Assert.Equal(2, Service.VinLpnMaterialTransactionGetListCount(1, 1, U, Nothing, Nothing, #3/2/2024#, #3/3/2024#, Nothing,
+                                                                      True, False, False, False, True, False, False, False, False, False, False, False, False, False, False))
+    End Sub
+
+    <Fact>
+    Public Sub QualityStatesSumEachLpnsUnitsByState()
+        Dim sku = "SKU-" & U
+        Dim item = NewItem(sku)
+        Service.TinLpnitemsUpdateQuality(CStr(NewLpnItem(NewLpn(U & "-A"), item, 10)), "2", 4D, "tester")
+        NewLpnItem(NewLpn(U & "-B"), item, 3)
+        Dim rows = Service.QualityStatesGetList(1, 1, sku, Nothing, Nothing, Nothing, 0, 50, "MAI_SKU ASC")
+        Assert.Equal("A:6/4,B:3/0", String.Join(",", rows.OrderBy(Function(r) r.LPN_CODE).Select(Function(r) r.LPN_CODE.Substring(U.Length + 1) & ":" & r.UNRESTRICTED_QTY.Value.ToString("0") & "/" & r.QUALITY_QTY.Value.ToString("0"))))
+        Assert.Equal(2, Service.QualityStatesGetListCount(1, 1, sku, Nothing, Nothing, Nothing))
     End Sub
 
 End Class

@@ -20,20 +20,6 @@ Public Class SettingsPricingTasksTests
     End Sub
 
 #Region "Base rows"
-    ''' <summary>Runs one statement on the test database with :name binds (name, value pairs) and returns the first value.</summary>
-    Private Shared Function Db(Sql As String, ParamArray Binds() As Object) As Object
-        Using cn As New Oracle.DataAccess.Client.OracleConnection With {.ConnectionString = System.Configuration.ConfigurationManager.ConnectionStrings("PRIVEREL.My.MySettings.Report").ConnectionString}
-            cn.Open()
-            Using cmd As New Oracle.DataAccess.Client.OracleCommand(Sql, cn)
-                cmd.BindByName = True
-                For i = 0 To Binds.Length - 1 Step 2
-                    cmd.Parameters.Add(CStr(Binds(i)), Binds(i + 1))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     Private Function NewRack(Code As String) As Long
         Return CLng(Db("INSERT INTO TLY_RACK_POSITIONS (RCP_LANE_ID, RCP_COLUMN, RCP_HEIGHT, RCP_CODE) VALUES (:lane, 1, 1, :code) RETURNING RCP_ID",
                        "lane", LaneId, "code", Code & Tag))
@@ -116,6 +102,21 @@ Public Class SettingsPricingTasksTests
         Assert.Equal("OPR:10 IPR:15", CStr(Db("SELECT string_agg(TRL_REASON || ':' || trim_scale(TRL_PRICE), ' ' ORDER BY TRL_ID) FROM TIN_TRACKING_LPNS WHERE TRL_ITEM_ID = :item", "item", item)))
         Assert.Throws(Of Exception)(Sub() Service.TmtItemPricingPricingProcess(id, OwnerId, DepotId, UserName))
     End Sub
+
+    <Fact>
+    Public Sub SettingsListTakesBlankBoxesAsNoFilter()
+        Dim NewSetting = Function(Notes As String) As Long
+                             Dim id = Service.TinLpnSettingsSequence()
+                             Service.TinLpnSettingsInsert(New VIN_LPN_SETTINGS_VO1 With {.LST_ID = id, .LST_OWNER_ID = OwnerId, .LST_DEPOT_ID = DepotId, .LST_DOCUMENT = "NA-" & id, .LST_NOTES = Notes, .LST_DATE = Date.Today}, UserName)
+                             Return id
+                         End Function
+        Dim a = NewSetting("Nota A"), b = NewSetting("Nota B")
+        ' As the form sends its boxes: document and note texts, the state combo's "-" (Nothing), the empty date mask (Nothing).
+        Dim Found = Function(Document As String, Notes As String) String.Join(",", Service.TinLpnSettingsGetList(OwnerId, DepotId, Document, Notes, Nothing, Nothing, 0, 50, "LST_ID DESC").Select(Function(l) l.LST_ID))
+        Assert.Equal(b & "," & a, Found("", ""))
+        Assert.Equal(CStr(a), Found("", "Nota A"))
+        Assert.Equal(1, Service.TinLpnSettingsGetListCount(OwnerId, DepotId, "NA-" & b, "", Nothing, Nothing))
+    End Sub
 #End Region
 
 #Region "Replenishment"
@@ -166,6 +167,24 @@ Public Class SettingsPricingTasksTests
         Assert.Equal(8D, task.TRP_QTY_REQUEST)
         Assert.Equal("LR" & Tag, task.LPN_SRC_CODE)
         Assert.Equal("LO" & Tag, task.TRP_LPN_LOCATION_DST_DESC)
+    End Sub
+
+    <Fact>
+    Public Sub ReplenishTaskListTakesTheCheckedStates()
+        Dim lpn = NewLpn("LR", NewRack("RS"))
+        Dim lpi = NewStock(lpn, NewItem("R", 1D), 10D)
+        Dim pending = NewTask("PE"), active = NewTask("AC"), done = NewTask("CO")
+        For Each t In {pending, active, done}
+            Db("INSERT INTO TRP_REPLENISH_TASKS (TRP_OWNER_ID, TRP_DEPOT_ID, TRP_TASK_ID, TRP_LPN_SRC_ID, TRP_LPNITEM_SRC_ID, TRP_QTY_REQUEST) VALUES (:own, :dpt, :tsk, :lpn, :lpi, 1)",
+               "own", OwnerId, "dpt", DepotId, "tsk", t, "lpn", lpn, "lpi", lpi)
+        Next
+        ' As the form sends its boxes: no task id, the state combo's name or Nothing, empty texts, the check boxes.
+        Dim Found = Function(StateName As String, AllChecked As Boolean, PendingChecked As Boolean, ActiveChecked As Boolean, CompleteChecked As Boolean) _
+            String.Join(",", Service.TmtReplenishTaskGetList(OwnerId, DepotId, 0, StateName, "", "", "", "", "", "", AllChecked, PendingChecked, ActiveChecked, False, False, CompleteChecked, False, 0, 50, "TRP_TASK_ID DESC").Select(Function(r) r.TRP_TASK_ID))
+        Assert.Equal(active & "," & pending, Found(Nothing, False, True, True, False))
+        Assert.Equal(CStr(done), Found(Nothing, False, False, False, True))
+        Assert.Equal(CStr(active), Found("Activa", True, False, False, False))
+        Assert.Equal(3, Service.TmtReplenishTaskGetListCount(OwnerId, DepotId, 0, Nothing, "R" & Tag, "", "LR" & Tag, "", "", "", True, False, False, False, False, False, False))
     End Sub
 #End Region
 
@@ -247,6 +266,22 @@ Public Class SettingsPricingTasksTests
             Assert.Equal("Conteo " & Tag, TaskValue(t, "TSK_DESCRIPTION"))
             Assert.Throws(Of Exception)(Sub() dao.sp_task_description_edit(-1, "x", UserName))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssignmentListsTheSignedInUsers()
+        Dim NewUser = Function(Name As String) CLng(Db("INSERT INTO TSC_USERS (USR_NAME, USR_PASSWORD) VALUES (:name, 'x') RETURNING USR_ID", "name", Name & Tag))
+        Dim SignIn = Sub(UserId As Long, LogType As String) Db("INSERT INTO TSC_USER_LOGS (LOG_USER_ID, LOG_OWNER_ID, LOG_DEPOT_ID, LOG_LOG_TYPE) VALUES (:usr, :own, :dpt, :type)",
+                                                               "usr", UserId, "own", OwnerId, "dpt", DepotId, "type", LogType)
+        Dim desk = NewUser("W"), gone = NewUser("O")
+        SignIn(1, "I") : SignIn(desk, "W") : SignIn(gone, "I") : SignIn(gone, "O")
+        ' Only the terminal user takes replenishment (RL) tasks here.
+        Db("INSERT INTO TSC_USERS_TASKTYPES (TTU_USER_ID, TTU_TASKTYPE_ID, TTU_OWNER_ID, TTU_DEPOT_ID) VALUES (1, 9, :own, :dpt)", "own", OwnerId, "dpt", DepotId)
+        ' As the form asks first: no user text (Nothing), every sign-in type (""), its first column descending.
+        Assert.Equal("developer", Service.TobProcessOrdersGetTaskType(OwnerId, DepotId, "LOG_ID Descending", Nothing, "", False, "RL").Single().USR_NAME)
+        Assert.Equal("W" & Tag & ",developer", String.Join(",", Service.VrpConnectedUsersVo2GetAllUsers(OwnerId, DepotId, "LOG_ID Descending", Nothing, "").Select(Function(u) u.USR_NAME)))
+        Assert.Equal("developer", Service.VrpTmConnectedUsersVo3GetOnlyTerminal(OwnerId, DepotId, "USR_ID Descending", Nothing, "I").Single().USR_NAME)
+        Assert.Equal("W" & Tag, Service.VrpConnectedUsersVo2GetAllUsers(OwnerId, DepotId, "USR_NAME Ascending", "w" & Tag.ToLower(), "").Single().USR_NAME)
     End Sub
 #End Region
 
