@@ -53,7 +53,7 @@ Public Class CreateEditLpnSettingsForm
                 DatagridControlCCL.CCLBotonAgregar.Enabled = False
                 DatagridControlCCL.CCLBotonEditar.Enabled = False
                 DatagridControlCCL.CCLBotonEliminar.Enabled = False
-            Else
+            ElseIf o IsNot Nothing Then ' under Mono an MDI child's first Activated comes before Load
                 LoadDatos(True)
             End If
         Catch Ex As Exception
@@ -62,8 +62,8 @@ Public Class CreateEditLpnSettingsForm
     End Sub
 
     ''' <summary>
-    ''' Load runs before the first Activated, so o already exists when Activated calls LoadDatos
-    ''' with o.LST_ID.
+    ''' On .NET Load runs before the first Activated, so o already exists when Activated calls
+    ''' LoadDatos with o.LST_ID; under Mono Load loads the lines itself.
     ''' </summary>
     Private Sub CreateEditExpnMarginItemForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
@@ -103,6 +103,7 @@ Public Class CreateEditLpnSettingsForm
                 TxtNote.Text = o.LST_NOTES
                 TxtState.Text = o.LST_STATE
                 TxtDate.Text = o.LST_DATE
+                LoadDatos(True)
 
             End If
 

@@ -530,7 +530,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                                            True, True, True,
                                            CCLControls.Controls.TipoOrden.Ordenar, False, True, 100,
                                            CCLControls.Controls.TipoDeLetra.Normal, 0, False, False,
-                                                           "A", "I", "dd/MM/yyyy hh:mm:ss")
+                                                           "A", "I", "dd/MM/yyyy HH:mm:ss")
         End Using
     End Sub
 End Class

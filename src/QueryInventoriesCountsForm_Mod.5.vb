@@ -484,7 +484,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
             Else
                 'Menu Asignar Usuarios
                 If DatagridControlCCLTareas.CCLMenu.Items.ContainsKey("AsignarUsuarios") Then
-                    For u As Integer = 0 To CType(DatagridControlCCLReconteo.CCLMenu.Items("AsignarUsuarios"), ToolStripMenuItem).DropDownItems.Count - 1
+                    For u As Integer = 0 To CType(DatagridControlCCLTareas.CCLMenu.Items("AsignarUsuarios"), ToolStripMenuItem).DropDownItems.Count - 1
                         If CType(DatagridControlCCLTareas.CCLMenu.Items("AsignarUsuarios"), ToolStripMenuItem).DropDownItems(u).Text = Row("USR_NAME").ToString Then
                             CType(CType(DatagridControlCCLTareas.CCLMenu.Items("AsignarUsuarios"), ToolStripMenuItem).DropDownItems(u), ToolStripMenuItem).Checked = True
                         Else

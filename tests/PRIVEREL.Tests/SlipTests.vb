@@ -16,20 +16,6 @@ Public Class SlipTests
         Db("INSERT INTO TMT_OWNER_DEPOTS (ODP_OWNER_ID, ODP_DEPOT_ID) VALUES (:own, :dpt)", "own", OwnerId, "dpt", DepotId)
     End Sub
 
-    ''' <summary>Runs one statement on the test database with :name binds (name, value pairs) and returns the first value.</summary>
-    Private Shared Function Db(Sql As String, ParamArray Binds() As Object) As Object
-        Using cn As New Oracle.DataAccess.Client.OracleConnection With {.ConnectionString = System.Configuration.ConfigurationManager.ConnectionStrings("PRIVEREL.My.MySettings.Report").ConnectionString}
-            cn.Open()
-            Using cmd As New Oracle.DataAccess.Client.OracleCommand(Sql, cn)
-                cmd.BindByName = True
-                For i = 0 To Binds.Length - 1 Step 2
-                    cmd.Parameters.Add(CStr(Binds(i)), Binds(i + 1))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
-
     ''' <summary>A batch of prices made as its form makes it; gives its ITPR_ID.</summary>
     Private Function NewPricing(Owner As Long, Description As String, Notes As String, Day As Date) As Long
         Dim id = Service.TmtItemPricingSequence()
