@@ -93,6 +93,14 @@ BEGIN
     RETURN v_ids;
 END $$;
 
+-- The filter " AND upper(p_column) = upper('<code>')" of a code typed in a box (the whole code, in
+-- any case); none when the box is blank.
+CREATE FUNCTION pk_invt_main.lpn_code_filter(p_column text, p_code varchar)
+RETURNS text
+LANGUAGE sql IMMUTABLE AS $$
+    SELECT CASE WHEN btrim(p_code) <> '' THEN format(' AND upper(%s) = upper(%L)', p_column, btrim(p_code)) ELSE '' END
+$$;
+
 -- The time of a date typed in a masked box, 'dd/MM/yyyy HH:mm' or 'dd/MM/yyyy'; with p_end the end
 -- of that minute or day (the first time after it).
 CREATE FUNCTION pk_invt_main.lpn_masked_date(p_text varchar, p_end boolean)
@@ -159,33 +167,20 @@ BEGIN
         || ' THEN coalesce(m.MAI_PACKAGING, 1) ELSE 1 END AS F) u'
         || ' WHERE lpi.LPI_DELETED = ''N'' AND lpn.LPN_DELETED = ''N'' AND lpi.LPI_QTY > 0'
         || format(' AND lpn.LPN_OWNER_ID = %L AND lpn.LPN_DEPOT_ID = %L', p_lpn_owner_id, p_lpn_depot_id);
-    IF btrim(p_lpn_code) <> '' THEN
-        v_base := v_base || format(' AND upper(lpn.LPN_CODE) = upper(%L)', btrim(p_lpn_code));
-    END IF;
-    IF btrim(p_mai_sku) <> '' THEN
-        v_base := v_base || format(' AND upper(m.MAI_SKU) = upper(%L)', btrim(p_mai_sku));
-    END IF;
-    IF btrim(p_mai_sku2) <> '' THEN
-        v_base := v_base || format(' AND upper(m.MAI_SKU2) = upper(%L)', btrim(p_mai_sku2));
-    END IF;
+    v_base := v_base || pk_invt_main.lpn_code_filter('lpn.LPN_CODE', p_lpn_code)
+        || pk_invt_main.lpn_code_filter('m.MAI_SKU', p_mai_sku) || pk_invt_main.lpn_code_filter('m.MAI_SKU2', p_mai_sku2);
     IF btrim(p_mai_description) <> '' THEN
         v_base := v_base || format(' AND strpos(upper(m.MAI_DESCRIPTION), upper(%L)) > 0', btrim(p_mai_description));
     END IF;
     IF p_lpi_qa_state_id IS NOT NULL THEN
         v_base := v_base || format(' AND lpi.LPI_QA_STATE_ID = %L', p_lpi_qa_state_id);
     END IF;
-    IF btrim(p_lpi_lot) <> '' THEN
-        v_base := v_base || format(' AND upper(lpi.LPI_LOT) = upper(%L)', btrim(p_lpi_lot));
-    END IF;
-    IF btrim(p_lpi_serial) <> '' THEN
-        v_base := v_base || format(' AND upper(lpi.LPI_SERIAL) = upper(%L)', btrim(p_lpi_serial));
-    END IF;
+    v_base := v_base || pk_invt_main.lpn_code_filter('lpi.LPI_LOT', p_lpi_lot)
+        || pk_invt_main.lpn_code_filter('lpi.LPI_SERIAL', p_lpi_serial);
     IF p_mai_id IS NOT NULL THEN
         v_base := v_base || format(' AND m.MAI_ID = %L', p_mai_id);
     END IF;
-    IF btrim(p_location) <> '' THEN
-        v_base := v_base || format(' AND upper(loc.LOCATION_CODE) = upper(%L)', btrim(p_location));
-    END IF;
+    v_base := v_base || pk_invt_main.lpn_code_filter('loc.LOCATION_CODE', p_location);
 
     v_order := coalesce(pk_invt_main.lpn_sort_clause(p_sort_expression, c_columns, 'b'), 'b.lpn_code asc') || ', b.lpi_id asc';
     IF p_take > 0 THEN
@@ -264,29 +259,18 @@ BEGIN
         || ' CROSS JOIN LATERAL (SELECT CASE WHEN s.UOM_ID = m.MAI_UOM_PACKING_ID AND s.UOM_ID <> m.MAI_UOM_HANDLING_ID'
         || ' THEN coalesce(m.MAI_PACKAGING, 1) ELSE 1 END AS F) u'
         || ' WHERE true';
-    IF btrim(p_lpn_code) <> '' THEN
-        v_base := v_base || format(' AND upper(lpn.LPN_CODE) = upper(%L)', btrim(p_lpn_code));
-    END IF;
-    IF btrim(p_mai_sku) <> '' THEN
-        v_base := v_base || format(' AND upper(m.MAI_SKU) = upper(%L)', btrim(p_mai_sku));
-    END IF;
-    IF btrim(p_mai_sku2) <> '' THEN
-        v_base := v_base || format(' AND upper(m.MAI_SKU2) = upper(%L)', btrim(p_mai_sku2));
-    END IF;
+    v_base := v_base || pk_invt_main.lpn_code_filter('lpn.LPN_CODE', p_lpn_code)
+        || pk_invt_main.lpn_code_filter('m.MAI_SKU', p_mai_sku) || pk_invt_main.lpn_code_filter('m.MAI_SKU2', p_mai_sku2);
     IF btrim(p_mai_description) <> '' THEN
         v_base := v_base || format(' AND strpos(upper(m.MAI_DESCRIPTION), upper(%L)) > 0', btrim(p_mai_description));
     END IF;
     IF btrim(p_lpi_qa_state_code) ~ '^[0-9]+$' THEN
         v_base := v_base || format(' AND qs.QST_ID = %L', btrim(p_lpi_qa_state_code));
-    ELSIF btrim(p_lpi_qa_state_code) <> '' THEN
-        v_base := v_base || format(' AND upper(qs.QST_CODE) = upper(%L)', btrim(p_lpi_qa_state_code));
+    ELSE
+        v_base := v_base || pk_invt_main.lpn_code_filter('qs.QST_CODE', p_lpi_qa_state_code);
     END IF;
-    IF btrim(p_lpi_lot) <> '' THEN
-        v_base := v_base || format(' AND upper(s.LOT) = upper(%L)', btrim(p_lpi_lot));
-    END IF;
-    IF btrim(p_lpi_serial) <> '' THEN
-        v_base := v_base || format(' AND upper(s.SERIAL) = upper(%L)', btrim(p_lpi_serial));
-    END IF;
+    v_base := v_base || pk_invt_main.lpn_code_filter('s.LOT', p_lpi_lot)
+        || pk_invt_main.lpn_code_filter('s.SERIAL', p_lpi_serial);
 
     v_order := pk_invt_main.lpn_sort_clause(p_order_column, c_columns, 'b');
     IF v_order IS NULL THEN

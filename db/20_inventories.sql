@@ -82,6 +82,19 @@ LANGUAGE sql IMMUTABLE AS $$
            || ' OFFSET ' || greatest(trunc(coalesce(p_skip, 0)), 0)
 $$;
 
+-- SQL text of one page of the rows that p_from (" FROM ..." with its WHERE) gives, with columns
+-- p_columns, sorted by the grid's sort (fn_order_by); and the number of all those rows.
+CREATE FUNCTION pk_invt_inventories.fn_page_query(p_columns varchar[], p_from text, p_sort_expression varchar,
+                                                  p_default varchar, p_skip numeric, p_take numeric,
+                                                  OUT p_query_result varchar, OUT p_count_query numeric)
+LANGUAGE plpgsql STABLE AS $$
+BEGIN
+    EXECUTE 'SELECT count(*)' || p_from INTO p_count_query;
+    p_query_result := 'SELECT ' || array_to_string(p_columns, ', ') || p_from
+        || pk_invt_inventories.fn_order_by(p_sort_expression, p_columns, p_default)
+        || pk_invt_inventories.fn_page(p_skip, p_take);
+END $$;
+
 -- Whether p_value is in p_spec: numbers and ranges separated by commas ("1,3-5", "4-", "-2");
 -- an empty spec takes every value.
 CREATE FUNCTION pk_invt_inventories.fn_in_ranges(p_value integer, p_spec varchar) RETURNS boolean
@@ -695,47 +708,39 @@ END $$;
 -- Counts
 -- ------------------------------------------------------------------------------------------
 
+-- SQL text of one page of the inventory's counts or results (p_source: fn_counts or fn_results,
+-- which give the same columns) and their number.
+CREATE FUNCTION pk_invt_inventories.fn_counts_page(p_source text, p_inventory_id numeric, p_sort_expression varchar,
+                                                   p_default varchar, p_skip numeric, p_take numeric,
+                                                   OUT p_query_result varchar, OUT p_count_query numeric)
+LANGUAGE sql STABLE AS $$
+    SELECT * FROM pk_invt_inventories.fn_page_query(ARRAY['INVC_INVENTORY_ID', 'INVC_LPN_ID', 'INVC_LPN_CODE',
+        'INVC_LOCATION_TYPE', 'INVC_LOCATION_ID', 'INVC_LOCATION', 'INVC_ITEM_ID', 'INVC_ITEM_SKU', 'INVC_ITEM_DESCRIPTION',
+        'INVC_ITEM_LOT', 'INVC_ITEM_CREATED_DATE', 'INVC_ITEM_EXPIRY_DATE', 'INVC_ITEM_SERIAL', 'INVC_ITEM_WEIGHT',
+        'INVC_ITEM_QA_STATE_ID', 'INVC_ITEM_QA_STATE_NAME', 'INVC_UOM_ID', 'INVC_UOM_DESCRIPTION', 'INVL_QTY',
+        'QTY_COUNT_1', 'QTY_COUNT_2', 'QTY_COUNT_3', 'QTY_COUNT_4', 'QTY_COUNTS', 'MATCHING_COUNTS',
+        'SELECTED_COUNT', 'INVC_QTY_FINAL']::varchar[],
+        ' FROM pk_invt_inventories.' || p_source || '(' || coalesce(CAST(p_inventory_id AS text), 'NULL') || ')',
+        p_sort_expression, p_default, p_skip, p_take)
+$$;
+
 -- SQL text of one page of the inventory's counts (fn_counts) and their number.
 CREATE FUNCTION pk_invt_inventories.sp_vin_inventory_counts_vo3(
     p_inventory_id numeric, p_sort_expression varchar, p_skip numeric, p_take numeric,
     OUT p_query_result varchar, OUT p_count_query numeric)
-LANGUAGE plpgsql STABLE AS $$
-DECLARE
-    v_columns varchar[] := ARRAY['INVC_INVENTORY_ID', 'INVC_LPN_ID', 'INVC_LPN_CODE', 'INVC_LOCATION_TYPE',
-        'INVC_LOCATION_ID', 'INVC_LOCATION', 'INVC_ITEM_ID', 'INVC_ITEM_SKU', 'INVC_ITEM_DESCRIPTION', 'INVC_ITEM_LOT',
-        'INVC_ITEM_CREATED_DATE', 'INVC_ITEM_EXPIRY_DATE', 'INVC_ITEM_SERIAL', 'INVC_ITEM_WEIGHT',
-        'INVC_ITEM_QA_STATE_ID', 'INVC_ITEM_QA_STATE_NAME', 'INVC_UOM_ID', 'INVC_UOM_DESCRIPTION', 'INVL_QTY',
-        'QTY_COUNT_1', 'QTY_COUNT_2', 'QTY_COUNT_3', 'QTY_COUNT_4', 'QTY_COUNTS', 'MATCHING_COUNTS',
-        'SELECTED_COUNT', 'INVC_QTY_FINAL'];
-BEGIN
-    SELECT count(*) INTO p_count_query FROM pk_invt_inventories.fn_counts(p_inventory_id);
-    p_query_result := 'SELECT ' || array_to_string(v_columns, ', ')
-        || ' FROM pk_invt_inventories.fn_counts(' || coalesce(CAST(p_inventory_id AS text), 'NULL') || ')'
-        || pk_invt_inventories.fn_order_by(p_sort_expression, v_columns,
-                                           'INVC_LOCATION ASC, INVC_LPN_CODE ASC, INVC_ITEM_SKU ASC, INVC_LOCATION_ID ASC')
-        || pk_invt_inventories.fn_page(p_skip, p_take);
-END $$;
+LANGUAGE sql STABLE AS $$
+    SELECT * FROM pk_invt_inventories.fn_counts_page('fn_counts', p_inventory_id, p_sort_expression,
+        'INVC_LOCATION ASC, INVC_LPN_CODE ASC, INVC_ITEM_SKU ASC, INVC_LOCATION_ID ASC', p_skip, p_take)
+$$;
 
 -- SQL text of one page of the inventory's results (fn_results) and their number.
 CREATE FUNCTION pk_invt_inventories.sp_tin_inventory_results(
     p_inventory_id numeric, p_sort_expression varchar, p_skip numeric, p_take numeric,
     OUT p_query_result varchar, OUT p_count_query numeric)
-LANGUAGE plpgsql STABLE AS $$
-DECLARE
-    v_columns varchar[] := ARRAY['INVC_INVENTORY_ID', 'INVC_LPN_ID', 'INVC_LPN_CODE', 'INVC_LOCATION_TYPE',
-        'INVC_LOCATION_ID', 'INVC_LOCATION', 'INVC_ITEM_ID', 'INVC_ITEM_SKU', 'INVC_ITEM_DESCRIPTION', 'INVC_ITEM_LOT',
-        'INVC_ITEM_CREATED_DATE', 'INVC_ITEM_EXPIRY_DATE', 'INVC_ITEM_SERIAL', 'INVC_ITEM_WEIGHT',
-        'INVC_ITEM_QA_STATE_ID', 'INVC_ITEM_QA_STATE_NAME', 'INVC_UOM_ID', 'INVC_UOM_DESCRIPTION', 'INVL_QTY',
-        'QTY_COUNT_1', 'QTY_COUNT_2', 'QTY_COUNT_3', 'QTY_COUNT_4', 'QTY_COUNTS', 'MATCHING_COUNTS',
-        'SELECTED_COUNT', 'INVC_QTY_FINAL'];
-BEGIN
-    SELECT count(*) INTO p_count_query FROM pk_invt_inventories.fn_results(p_inventory_id);
-    p_query_result := 'SELECT ' || array_to_string(v_columns, ', ')
-        || ' FROM pk_invt_inventories.fn_results(' || coalesce(CAST(p_inventory_id AS text), 'NULL') || ')'
-        || pk_invt_inventories.fn_order_by(p_sort_expression, v_columns,
-                                           'INVC_LOCATION ASC, INVC_LPN_CODE ASC, INVC_ITEM_SKU ASC, INVC_ITEM_LOT ASC, INVC_ITEM_QA_STATE_ID ASC')
-        || pk_invt_inventories.fn_page(p_skip, p_take);
-END $$;
+LANGUAGE sql STABLE AS $$
+    SELECT * FROM pk_invt_inventories.fn_counts_page('fn_results', p_inventory_id, p_sort_expression,
+        'INVC_LOCATION ASC, INVC_LPN_CODE ASC, INVC_ITEM_SKU ASC, INVC_ITEM_LOT ASC, INVC_ITEM_QA_STATE_ID ASC', p_skip, p_take)
+$$;
 
 -- Sets one column of count row p_invc_id of an open inventory of the owner and depot, from the
 -- text the review grid gives: INVC_QTY, INVC_LPN_CODE, INVC_LOCATION, INVC_ITEM_SKU, INVC_ITEM_LOT,
@@ -1064,10 +1069,9 @@ DECLARE
     v_where text := ' WHERE INVT_INVENTORY_ID = ' || coalesce(CAST(p_inventory_id AS text), 'NULL')
         || CASE WHEN coalesce(p_count, 0) <> 0 THEN ' AND INVT_COUNT = ' || p_count ELSE '' END;
 BEGIN
-    EXECUTE 'SELECT count(*) FROM VIN_INVENTORY_TASKS_VO2' || v_where INTO p_count_query;
-    p_query_result := 'SELECT ' || array_to_string(v_columns, ', ') || ' FROM VIN_INVENTORY_TASKS_VO2' || v_where
-        || pk_invt_inventories.fn_order_by(p_sort_expression, v_columns, 'INVT_TASK_ID ASC')
-        || pk_invt_inventories.fn_page(p_skip, p_take);
+    SELECT * INTO p_query_result, p_count_query
+      FROM pk_invt_inventories.fn_page_query(v_columns, ' FROM VIN_INVENTORY_TASKS_VO2' || v_where, p_sort_expression,
+                                             'INVT_TASK_ID ASC', p_skip, p_take);
 END $$;
 
 -- SQL text of one page of the lines of inventory task p_invt_task_id matching the location
@@ -1075,32 +1079,23 @@ END $$;
 CREATE FUNCTION pk_invt_inventories.sp_invt_task_locations(
     p_invt_task_id numeric, p_depot_id numeric, p_locations varchar, p_sort_expression varchar, p_skip numeric,
     p_take numeric, OUT p_query_result varchar, OUT p_count_query numeric)
-LANGUAGE plpgsql STABLE AS $$
-DECLARE
-    v_from text := ' FROM pk_invt_inventories.fn_task_locations(' || coalesce(CAST(p_invt_task_id AS text), 'NULL') || ', '
-        || coalesce(CAST(p_depot_id AS text), 'NULL') || ', ' || quote_nullable(p_locations) || ')';
-BEGIN
-    EXECUTE 'SELECT count(*)' || v_from INTO p_count_query;
-    p_query_result := 'SELECT LOCATION_CODE, LOCATION_ID' || v_from
-        || pk_invt_inventories.fn_order_by(p_sort_expression, ARRAY['LOCATION_CODE', 'LOCATION_ID'], 'LOCATION_CODE ASC, LOCATION_ID ASC')
-        || pk_invt_inventories.fn_page(p_skip, p_take);
-END $$;
+LANGUAGE sql STABLE AS $$
+    SELECT * FROM pk_invt_inventories.fn_page_query(ARRAY['LOCATION_CODE', 'LOCATION_ID']::varchar[],
+        ' FROM pk_invt_inventories.fn_task_locations(' || coalesce(CAST(p_invt_task_id AS text), 'NULL') || ', '
+        || coalesce(CAST(p_depot_id AS text), 'NULL') || ', ' || quote_nullable(p_locations) || ')',
+        p_sort_expression, 'LOCATION_CODE ASC, LOCATION_ID ASC', p_skip, p_take)
+$$;
 
 -- SQL text of one page of the rack positions of the depot matching the location filter
 -- (LOCATION_CODE, LOCATION_ID) and their number.
 CREATE FUNCTION pk_invt_inventories.sp_get_locations(
     p_locations varchar, p_depot_id numeric, p_sort_expression varchar, p_skip numeric, p_take numeric,
     OUT p_query_result varchar, OUT p_count_query numeric)
-LANGUAGE plpgsql STABLE AS $$
-DECLARE
-    v_from text := ' FROM pk_invt_inventories.fn_rack_positions(' || coalesce(CAST(p_depot_id AS text), 'NULL') || ', '
-        || quote_nullable(p_locations) || ')';
-BEGIN
-    EXECUTE 'SELECT count(*)' || v_from INTO p_count_query;
-    p_query_result := 'SELECT LOCATION_CODE, LOCATION_ID' || v_from
-        || pk_invt_inventories.fn_order_by(p_sort_expression, ARRAY['LOCATION_CODE', 'LOCATION_ID'], 'LOCATION_CODE ASC, LOCATION_ID ASC')
-        || pk_invt_inventories.fn_page(p_skip, p_take);
-END $$;
+LANGUAGE sql STABLE AS $$
+    SELECT * FROM pk_invt_inventories.fn_page_query(ARRAY['LOCATION_CODE', 'LOCATION_ID']::varchar[],
+        ' FROM pk_invt_inventories.fn_rack_positions(' || coalesce(CAST(p_depot_id AS text), 'NULL') || ', '
+        || quote_nullable(p_locations) || ')', p_sort_expression, 'LOCATION_CODE ASC, LOCATION_ID ASC', p_skip, p_take)
+$$;
 
 -- Deletes the task lines whose ids (INTL_ID) come as a comma list, of open inventories;
 -- P_RETURNVALUE = how many.

@@ -686,32 +686,49 @@ LANGUAGE sql AS $$
      WHERE TSK_ID = p_task_id
 $$;
 
+-- Does action p_action on one task, which then takes state p_state, or tells why it can't.
+CREATE FUNCTION pk_maintenance.fn_task_act(p_task_id numeric, p_action varchar, p_state varchar, p_username varchar)
+RETURNS varchar
+LANGUAGE plpgsql AS $$
+DECLARE
+    v_msg varchar;
+BEGIN
+    v_msg := coalesce(pk_maintenance.fn_task_refusal(p_task_id::bigint, p_action), 'EXIT_SUCCESS');
+    IF v_msg = 'EXIT_SUCCESS' THEN
+        PERFORM pk_maintenance.fn_task_set_state(p_task_id::bigint, p_state, p_username);
+    END IF;
+    RETURN v_msg;
+END $$;
+
+-- The same on each task of a list; one refused task leaves them all as they were.
+CREATE FUNCTION pk_maintenance.fn_task_act_all(p_tasks_id varchar, p_action varchar, p_state varchar,
+                                               p_username varchar) RETURNS varchar
+LANGUAGE plpgsql AS $$
+DECLARE
+    v_id bigint;
+BEGIN
+    FOR v_id IN SELECT x FROM pk_maintenance.fn_task_list(p_tasks_id, p_action) x LOOP
+        PERFORM pk_maintenance.fn_task_set_state(v_id, p_state, p_username);
+    END LOOP;
+    RETURN 'EXIT_SUCCESS';
+EXCEPTION WHEN OTHERS THEN
+    RETURN SQLERRM;
+END $$;
+
 CREATE FUNCTION pk_maintenance.sp_tasks_enable_vld(p_task_id numeric, OUT p_msg varchar)
 LANGUAGE sql STABLE AS $$
     SELECT coalesce(pk_maintenance.fn_task_refusal(p_task_id::bigint, 'ENABLE'), 'EXIT_SUCCESS')
 $$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_enable(p_task_id numeric, p_uname varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-BEGIN
-    p_msg := coalesce(pk_maintenance.fn_task_refusal(p_task_id::bigint, 'ENABLE'), 'EXIT_SUCCESS');
-    IF p_msg = 'EXIT_SUCCESS' THEN
-        PERFORM pk_maintenance.fn_task_set_state(p_task_id::bigint, 'AC', p_uname);
-    END IF;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act(p_task_id, 'ENABLE', 'AC', p_uname)
+$$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_enable_all(p_tasks_id varchar, p_username varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-DECLARE
-    v_id bigint;
-BEGIN
-    FOR v_id IN SELECT x FROM pk_maintenance.fn_task_list(p_tasks_id, 'ENABLE') x LOOP
-        PERFORM pk_maintenance.fn_task_set_state(v_id, 'AC', p_username);
-    END LOOP;
-    p_msg := 'EXIT_SUCCESS';
-EXCEPTION WHEN OTHERS THEN
-    p_msg := SQLERRM;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act_all(p_tasks_id, 'ENABLE', 'AC', p_username)
+$$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_complete_vld(p_task_id numeric, OUT p_msg varchar)
 LANGUAGE sql STABLE AS $$
@@ -719,26 +736,14 @@ LANGUAGE sql STABLE AS $$
 $$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_complete(p_task_id numeric, p_uname varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-BEGIN
-    p_msg := coalesce(pk_maintenance.fn_task_refusal(p_task_id::bigint, 'COMPLETE'), 'EXIT_SUCCESS');
-    IF p_msg = 'EXIT_SUCCESS' THEN
-        PERFORM pk_maintenance.fn_task_set_state(p_task_id::bigint, 'CO', p_uname);
-    END IF;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act(p_task_id, 'COMPLETE', 'CO', p_uname)
+$$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_complete_all(p_tasks_id varchar, p_username varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-DECLARE
-    v_id bigint;
-BEGIN
-    FOR v_id IN SELECT x FROM pk_maintenance.fn_task_list(p_tasks_id, 'COMPLETE') x LOOP
-        PERFORM pk_maintenance.fn_task_set_state(v_id, 'CO', p_username);
-    END LOOP;
-    p_msg := 'EXIT_SUCCESS';
-EXCEPTION WHEN OTHERS THEN
-    p_msg := SQLERRM;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act_all(p_tasks_id, 'COMPLETE', 'CO', p_username)
+$$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_cancel_vld(p_task_id numeric, OUT p_msg varchar)
 LANGUAGE sql STABLE AS $$
@@ -746,26 +751,14 @@ LANGUAGE sql STABLE AS $$
 $$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_cancel(p_task_id numeric, p_uname varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-BEGIN
-    p_msg := coalesce(pk_maintenance.fn_task_refusal(p_task_id::bigint, 'CANCEL'), 'EXIT_SUCCESS');
-    IF p_msg = 'EXIT_SUCCESS' THEN
-        PERFORM pk_maintenance.fn_task_set_state(p_task_id::bigint, 'CA', p_uname);
-    END IF;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act(p_task_id, 'CANCEL', 'CA', p_uname)
+$$;
 
 CREATE FUNCTION pk_maintenance.sp_tasks_cancel_all(p_tasks_id varchar, p_username varchar, OUT p_msg varchar)
-LANGUAGE plpgsql AS $$
-DECLARE
-    v_id bigint;
-BEGIN
-    FOR v_id IN SELECT x FROM pk_maintenance.fn_task_list(p_tasks_id, 'CANCEL') x LOOP
-        PERFORM pk_maintenance.fn_task_set_state(v_id, 'CA', p_username);
-    END LOOP;
-    p_msg := 'EXIT_SUCCESS';
-EXCEPTION WHEN OTHERS THEN
-    p_msg := SQLERRM;
-END $$;
+LANGUAGE sql AS $$
+    SELECT pk_maintenance.fn_task_act_all(p_tasks_id, 'CANCEL', 'CA', p_username)
+$$;
 
 -- Priorities are whole numbers from 1 up; finished tasks keep theirs.
 CREATE FUNCTION pk_maintenance.sp_taskspriority_change_vld(p_task_id numeric, p_value numeric, OUT p_msg varchar)

@@ -15,6 +15,15 @@ Public Class TmtInventoriesDao
     End Sub
 
     ''' <summary>
+    ''' Raises the error text the procedure gave in p_msg unless it is EXIT_SUCCESS.
+    ''' </summary>
+    Private Shared Sub ThrowIfFailed(p_msg As ObjectParameter)
+        If p_msg.Value <> "EXIT_SUCCESS" Then
+            Throw New Exception(p_msg.Value)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Runs query text on the context's connection. InventoryId, when given, is bound as
     ''' :INVT_ID.
     ''' </summary>
@@ -41,6 +50,18 @@ Public Class TmtInventoriesDao
     End Function
 
     ''' <summary>
+    ''' The query sorted by SortExpression (DefaultSort when it is empty); one page of it unless
+    ''' Skip and Take are both 0.
+    ''' </summary>
+    Private Shared Function SortedPage(Of T)(Query As IQueryable(Of T), SortExpression As String, DefaultSort As String, Skip As Long, Take As Long) As List(Of T)
+        Query = Util.OrderBy(Query, If(String.IsNullOrEmpty(SortExpression), DefaultSort, SortExpression))
+        If Take = 0 And Skip = 0 Then
+            Return Query.ToList
+        End If
+        Return Query.Skip(Skip).Take(Take).ToList
+    End Function
+
+    ''' <summary>
     ''' The filter shared by GetList and GetListCount. An empty text, 0 counts or an unset date
     ''' drops that condition; the dates bound the start and the end of the inventory.
     ''' </summary>
@@ -61,12 +82,7 @@ Public Class TmtInventoriesDao
             Dim list = Filter(InvtName, InvtOwnerId, InvtDepotId, InvtCounts, InvtDateStart, InvtDateEnd, InvtNotes, InvtState)
             ' Paging needs an ordered query, so the newest inventory comes first when no sort is
             ' given.
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "INVT_ID desc", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "INVT_ID desc", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -85,9 +101,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORIES_CREATE(o.INVT_NAME, o.INVT_OWNER_ID, o.INVT_DEPOT_ID, o.INVT_COUNTS, o.INVT_DATE_START, o.INVT_NOTES, o.INVT_INVENTORYTYPE_ID, p_returnvalue, UName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -98,9 +112,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORIES_DELETE(EMITID, OwnerId, DepotId, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -111,9 +123,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORIES_UPDATE(o.INVT_ID, o.INVT_OWNER_ID, o.INVT_DEPOT_ID, o.INVT_NAME, o.INVT_COUNTS, o.INVT_DATE_START, o.INVT_NOTES, p_returnvalue, UName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -151,9 +161,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVTCOUNT_ITEMS_CREATE(p_inventory_id, p_skus, p_username, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -168,9 +176,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_TASKS_CREATE2(INVENTORY_ID, UserId, COUNT, TYPE, CREATED_BY, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
             Return p_returnvalue.Value
         Catch ex As Exception
             Throw
@@ -189,12 +195,7 @@ Public Class TmtInventoriesDao
                        And (o.INVC_LPN_CODE = INVC_LPN_CODE Or INVC_LPN_CODE Is Nothing) _
                        And (o.INVC_ITEM_SKU = INVC_ITEM_SKU Or INVC_ITEM_SKU Is Nothing)
                        Select o
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "INVC_ID", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "INVC_ID", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -220,12 +221,7 @@ Public Class TmtInventoriesDao
     Public Function GetListCycleCounting(InvtName As String, InvtOwnerId As Long, InvtDepotId As Long, InvtCounts As Long, InvtDateStart As Date, InvtDateEnd As Date, InvtNotes As String, InvtState As String, Skip As Long, Take As Long, SortExpression As String) As List(Of VIN_CYCLE_COUNTING_VO1)
         Try
             Dim list = FilterCycleCounting(InvtName, InvtOwnerId, InvtDepotId, InvtCounts, InvtDateStart, InvtDateEnd, InvtNotes, InvtState)
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "CYCT_ID desc", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "CYCT_ID desc", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -285,9 +281,7 @@ Public Class TmtInventoriesDao
             Dim p_query_result As New ObjectParameter("p_query_result", "")
             Dim p_count_query As New ObjectParameter("p_count_query", "")
             Context.PK_REPLENISH_SP_REPLENISH_PROCESS_FORECAST(p_owner_id, p_depot_id, p_username, SortExpression, Skip, Take, p_query_result, p_count_query, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
             p_count_rows = p_count_query.Value
             Return Fill(p_query_result.Value)
         Catch ex As Exception
@@ -302,9 +296,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_REPLENISH_SP_CREATE_REPLENISH_JOBS2(p_rpf_ids, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -319,9 +311,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_lst_id As New ObjectParameter("p_lst_id", "")
             Context.PK_INVT_INVENTORIES_SP_INVC_SETTING_SIM(InvtId, SettingTypeId, UserName, p_msg, p_lst_id)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
             Dim SimId As Long = p_lst_id.Value
             Dim q = From o In Context.VIN_INVT_SETTINGLINES_SIM_VO1
                     Where o.INSL_SETTINGSIM_ID = SimId
@@ -349,9 +339,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVC_SETTING(InvtId, SettingTypeId, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -361,9 +349,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_COUNTS_SPLIT(INVC_ID, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -377,9 +363,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_COUNTS_FIX(OwnerId, DepotId, INVC_ID, ColumnName, Value, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -389,9 +373,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_COUNTS_DELETE(INVC_ID, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -422,12 +404,7 @@ Public Class TmtInventoriesDao
             Dim list = From o In Context.VIN_CYCLE_COUNTING_TASKS_VO1
                        Where o.CYCT_CYCLE_COUNTING_ID = CYCT_ID
                        Select o
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "CYCT_ID", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "CYCT_ID", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -448,9 +425,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_USERTASK_CHANGE_ALL(TaskIds, CInt(UserId), UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -463,9 +438,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_ENABLE_ALL(TaskIds, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -475,9 +448,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_COMPLETE(TaskId, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -507,9 +478,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVT_TASKLINE_CREATE(TaskId, Locations, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -519,9 +488,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVT_TASKS_CREATE2(p_inventory_id, p_locations, p_count, p_user, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -551,12 +518,7 @@ Public Class TmtInventoriesDao
             Dim list = From o In Context.VIN_INVENTORY_LPNITEMS_VO1
                        Where o.INVL_INVENTORY_ID = INVT_ID
                        Select o
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "INVL_ID desc", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "INVL_ID desc", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -578,12 +540,7 @@ Public Class TmtInventoriesDao
             Dim list = From o In Context.VIN_INVENTORY_TASKS_RC_VO1
                        Where o.ITRC_INVENTORY_ID = INVT_ID
                        Select o
-            list = Util.OrderBy(list, If(String.IsNullOrEmpty(SortExpression), "ITRC_ID", SortExpression))
-            If Take = 0 And Skip = 0 Then
-                Return list.ToList
-            Else
-                Return list.Skip(Skip).Take(Take).ToList
-            End If
+            Return SortedPage(list, SortExpression, "ITRC_ID", Skip, Take)
         Catch ex As Exception
             Throw
         End Try
@@ -597,9 +554,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_USERS_CREATE(o.INVU_INVENTORY_ID, o.INVU_USER_ID, UserName, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
             Return Context.TIN_INVENTORY_USERS.Find(CLng(p_returnvalue.Value))
         Catch ex As Exception
             Throw
@@ -646,9 +601,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_USERS_DELETE(INVU_ID, INVU_INVENTORY_ID, INVU_USER_ID.ToString, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -677,9 +630,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_TASKS_DELETE_ALL(TaskIds, UserName, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
             Return p_returnvalue.Value
         Catch ex As Exception
             Throw
@@ -717,9 +668,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVENTORY_LPNITEM_COPY(INVT_ID, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -729,9 +678,7 @@ Public Class TmtInventoriesDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASK_DESCRIPTION_EDIT(TaskId, Description, UserName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -745,9 +692,7 @@ Public Class TmtInventoriesDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             Dim p_returnvalue As New ObjectParameter("p_returnvalue", "")
             Context.PK_INVT_INVENTORIES_TIN_INVENTORY_TASKLINES_DELETE(TaskLineIds, UserName, p_returnvalue, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try

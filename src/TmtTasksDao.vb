@@ -12,6 +12,15 @@ Public Class TmtTasksDao
     End Sub
 
     ''' <summary>
+    ''' Raises the error text the procedure gave in p_msg unless it is EXIT_SUCCESS.
+    ''' </summary>
+    Private Shared Sub ThrowIfFailed(p_msg As ObjectParameter)
+        If p_msg.Value <> "EXIT_SUCCESS" Then
+            Throw New Exception(p_msg.Value)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Assigns the task to UserId (Nothing leaves it unassigned) on the tracked entity. The
     ''' caller saves the context.
     ''' </summary>
@@ -42,9 +51,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_ENABLE(TaskId, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -55,9 +62,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_ENABLE_ALL(TaskIds, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -77,9 +82,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_COMPLETE(TaskId, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -99,9 +102,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_CANCEL(TaskId, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -112,9 +113,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKS_CANCEL_ALL(TaskIds, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -129,9 +128,7 @@ Public Class TmtTasksDao
             Dim p_msg As New ObjectParameter("p_msg", "")
             ' The procedure takes the owner and the task as text.
             Context.PK_MAINTENANCE_SP_USER_TASK_CHANGE(OwnerId.ToString, DepotId, TaskId.ToString, TaskType, EnabledTasks, UserId, UName, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -151,9 +148,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKSPRIORITY_CHANGE(TaskId, Value, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -164,9 +159,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_MAINTENANCE_SP_TASKSPRIORITY_CHANGE_ALL(TaskIds, Value, User, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
@@ -180,9 +173,7 @@ Public Class TmtTasksDao
         Try
             Dim p_msg As New ObjectParameter("p_msg", "")
             Context.PK_INVT_INVENTORIES_SP_INVT_TASKS_CREATE2(p_inventory_id, p_locations, p_count, p_user, p_msg)
-            If p_msg.Value <> "EXIT_SUCCESS" Then
-                Throw New Exception(p_msg.Value)
-            End If
+            ThrowIfFailed(p_msg)
         Catch ex As Exception
             Throw
         End Try
