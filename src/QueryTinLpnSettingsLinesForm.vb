@@ -46,6 +46,7 @@ Public Class QueryTinLpnSettingsLinesForm
             If Not String.IsNullOrEmpty(_Row("INVT_SETTING_ID").ToString.Trim) Then
                 SettingsLine.LSL_LPNSETTING_ID = CLng(_Row("INVT_SETTING_ID"))
             End If
+            RefreshReport(True)
 
         Catch ex As Exception
             Throw ex
@@ -53,12 +54,12 @@ Public Class QueryTinLpnSettingsLinesForm
     End Sub
 
     ''' <summary>
-    ''' Load always runs before the first Activated, so SettingsLine is already built when the
-    ''' report first queries with it. The service query runs again on every activation.
+    ''' On .NET Load runs before the first Activated; under Mono it comes after, so Load shows the
+    ''' report itself. The service query runs again on every activation.
     ''' </summary>
     Private Sub CreateEditLpnSettingsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
-            RefreshReport(True)
+            If SettingsLine IsNot Nothing Then RefreshReport(True)
         Catch ex As Exception
             Throw ex
         End Try

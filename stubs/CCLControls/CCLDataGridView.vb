@@ -1,7 +1,7 @@
 ' Stand-in for the inner grid (CCLDatagridControl.CCLDataGridView) of the maker's grid control
 ' library (CCLControls), which can't be had: a DataGridView with the two extras the forms use,
-' ColumnsCCL and Cargando, plus the Enter key that moves along the row and the progress-bar cells
-' that the forms' progress columns show.
+' ColumnsCCL and Cargando, plus the Enter key that moves along the row, Ctrl+click selection and the
+' progress-bar cells that the forms' progress columns show.
 Public Class CCLDataGridView
     Inherits DataGridView
 
@@ -23,6 +23,27 @@ Public Class CCLDataGridView
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Ctrl+click adds a row to the selection or takes it out. (Mono's grid toggles the
+    ''' row twice and drops the rest of the selection, so the selection is put right here.)</summary>
+    Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+        Dim celda As HitTestInfo = HitTest(e.X, e.Y)
+        If e.Button <> MouseButtons.Left OrElse (ModifierKeys And Keys.Control) = 0 OrElse Not MultiSelect OrElse
+           SelectionMode <> DataGridViewSelectionMode.FullRowSelect OrElse celda.Type <> DataGridViewHitTestType.Cell Then
+            MyBase.OnMouseDown(e)
+            Return
+        End If
+        Dim antes As New List(Of Integer)
+        For Each fila As DataGridViewRow In SelectedRows
+            antes.Add(fila.Index)
+        Next
+        Dim estaba As Boolean = Rows(celda.RowIndex).Selected
+        MyBase.OnMouseDown(e)
+        For Each i As Integer In antes
+            Rows(i).Selected = True
+        Next
+        Rows(celda.RowIndex).Selected = Not estaba
+    End Sub
 
     Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
         If AvanzarConEnter AndAlso (keyData And Keys.KeyCode) = Keys.Enter AndAlso (keyData And Keys.Modifiers) = Keys.None Then
