@@ -25,7 +25,7 @@ CREATE SEQUENCE TMT_LOADER_PROCESS_SEQ;
 -- Time since a task was enabled, as the task views show it ("hh:mi:ss").
 CREATE FUNCTION FN_ELAPSED_TIME(p_since timestamp) RETURNS varchar
 LANGUAGE sql STABLE AS $$
-    SELECT CASE WHEN p_since IS NULL THEN NULL
+    SELECT CASE WHEN p_since IS NULL THEN '00:00:00'
                 ELSE lpad(floor(extract(epoch FROM LOCALTIMESTAMP(0) - p_since) / 3600)::text, 2, '0')
                      || to_char(LOCALTIMESTAMP(0) - p_since, ':MI:SS') END
 $$;
