@@ -10,17 +10,23 @@ DB_HOST=127.0.0.1
 DB_PORT=5432
 DB_USER=invuser
 DB_PASSWORD=invuser
+# The program's users run it in es-CO (day-first dates, decimal comma): ./start and the tests run
+# Mono in this locale (Mono takes its culture from LC_ALL or LANG).
+PROGRAM_LOCALE=es_CO.UTF-8
 
 install_packages() {
   local missing=()
   command -v mono >/dev/null || missing+=(mono-complete)
   command -v xvfb-run >/dev/null || missing+=(xvfb xauth)
   [ -x /usr/lib/postgresql/$PG_VERSION/bin/postgres ] || missing+=(postgresql)
+  [ -e /usr/share/i18n/locales/${PROGRAM_LOCALE%%.*} ] || missing+=(locales)
   if [ ${#missing[@]} -gt 0 ]; then
     echo "installing: ${missing[*]}"
     apt-get update -qq
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${missing[@]}" >/dev/null
   fi
+  # The SQLLDR stand-in reads the decimal mark of this locale, so the system must have it.
+  locale -a | grep -qix "${PROGRAM_LOCALE/UTF-8/utf8}" || localedef -i "${PROGRAM_LOCALE%%.*}" -f UTF-8 "$PROGRAM_LOCALE"
 }
 
 start_postgres() {

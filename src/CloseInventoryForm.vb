@@ -145,14 +145,14 @@ Public Class CloseInventoryForm
         End Try
     End Sub
 
-    Private Sub DatagridControlCCL1_DalvodexConsultarDatos(dtgControl As CCLDatagridControl)
+    Private Sub DatagridControlCCL1_DalvodexConsultarDatos(dtgControl As CCLDatagridControl) Handles DatagridControlCCL1.CCLConsultarDatos
         Try
             LoadDatos(False)
         Catch ex As Exception
             CCLUtilidades.ShowError(ex)
         End Try
     End Sub
-    Private Sub DatagridControlCCL1_DalvodexCeldaModificada(Row As DataRow, sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs, RowState As System.Data.DataRowState, NombreColumna As String, TipoAccesoDatos As CCLControls.CCLDatagridControl.TipoDeAccesoADatos, ByRef CeldaConError As Boolean, ByRef MensajeError As String)
+    Private Sub DatagridControlCCL1_DalvodexCeldaModificada(Row As DataRow, sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs, RowState As System.Data.DataRowState, NombreColumna As String, TipoAccesoDatos As CCLControls.CCLDatagridControl.TipoDeAccesoADatos, ByRef CeldaConError As Boolean, ByRef MensajeError As String) Handles DatagridControlCCL1.CCLCeldaModificada
         Try
             LoadDatos(False)
         Catch ex As Exception

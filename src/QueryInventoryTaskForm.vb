@@ -30,6 +30,8 @@ Public Class QueryInventoryTaskForm
 
     Private Sub QueryInventoryTaskForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            ' Under Mono this dialog gets no Activated, so Load builds the report itself.
+            Me.RefreshReport(True)
             ReportViewer1.RefreshReport()
         Catch ex As Exception
             Throw ex

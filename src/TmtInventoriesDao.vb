@@ -1,3 +1,4 @@
+Imports System.Data.Entity
 Imports System.Data.Entity.Core.Objects
 Imports Oracle.DataAccess.Client
 
@@ -51,10 +52,11 @@ Public Class TmtInventoriesDao
 
     ''' <summary>
     ''' The query sorted by SortExpression (DefaultSort when it is empty); one page of it unless
-    ''' Skip and Take are both 0.
+    ''' Skip and Take are both 0. The rows are read untracked, so a reload after a task action
+    ''' shows the current rows, not the ones the context already holds.
     ''' </summary>
-    Private Shared Function SortedPage(Of T)(Query As IQueryable(Of T), SortExpression As String, DefaultSort As String, Skip As Long, Take As Long) As List(Of T)
-        Query = Util.OrderBy(Query, If(String.IsNullOrEmpty(SortExpression), DefaultSort, SortExpression))
+    Private Shared Function SortedPage(Of T As Class)(Query As IQueryable(Of T), SortExpression As String, DefaultSort As String, Skip As Long, Take As Long) As List(Of T)
+        Query = Util.OrderBy(Query.AsNoTracking, If(String.IsNullOrEmpty(SortExpression), DefaultSort, SortExpression))
         If Take = 0 And Skip = 0 Then
             Return Query.ToList
         End If

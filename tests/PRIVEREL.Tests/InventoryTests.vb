@@ -149,6 +149,10 @@ Public Class InventoryTests
         dao.sp_invt_tasks_create2(inventory, U & ";2-4;;;", 1, User)
         Dim task = Tasks(inventory, 1).Rows.Cast(Of DataRow)().Single()
         Assert.Equal(3L, CLng(task("INVT_LINES")))
+        ' Two of the three locations counted: the progress is a fraction, as the reports and bars read it.
+        Db("UPDATE TIN_INVENTORY_TASKLINES SET INTL_STATE = 'CO' WHERE INTL_ID IN (SELECT INTL_ID FROM TIN_INVENTORY_TASKLINES WHERE INTL_INVT_ID = :p0 LIMIT 2)", task("INVT_ID"))
+        Assert.Equal(66D, Math.Truncate(CDec(Tasks(inventory, 1).Rows(0)("INVT_PROGRESS")) * 100))
+        Assert.Equal(0.6667D, Service.TmtInventoriesGetList("INV " & U, 1, 1, 0, Nothing, Nothing, Nothing, Nothing, 0, 0, "").Single().INVT_PROGRESS)
         Dim ex = Assert.Throws(Of Exception)(Sub() dao.sp_invt_tasks_create2(inventory, U & ";3;;;", 1, User))
         Assert.Contains("No hay ubicaciones", ex.Message)
         Assert.Equal(1, dao.DeleteTask(CStr(task("INVT_ID")), User))
@@ -224,6 +228,24 @@ Public Class InventoryTests
         Next
         Dim progress = dao.GetQueryResultSet(c(0), kpis.Single(Function(k) k.IKPI_CODE = "PROGRESS").IKPI_SQL_GROUP)
         Assert.Equal(2D, CDec(progress.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("KPI_SERIE")) = "Contadas")("KPI_VALUE")))
+    End Sub
+
+    <Fact>
+    Public Sub RecountGridShowsTheStateAndPriorityAfterEachAction()
+        Dim c = CountedLane()
+        Dim task = CLng(Db("INSERT INTO TMT_TASKS (TSK_NAME, TSK_TYPE_ID, TSK_OWNER_ID, TSK_DEPOT_ID, TSK_PRIORITY, TSK_STATE, TSK_DATE) VALUES ('RC', 1, 1, 1, 5, 'PE', LOCALTIMESTAMP(0)) RETURNING TSK_ID"))
+        Db("INSERT INTO TIN_INVENTORY_TASKS_RC (ITRC_INVENTORY_ID, ITRC_TASK_ID, ITRC_LOCATION_TYPE, ITRC_LOCATION_ID, ITRC_LPN_ID, ITRC_ITEM_ID, ITRC_ITEM_QA_STATE_ID, ITRC_QTY, ITRC_UOM_ID) VALUES (:p0, :p1, 'RCP', :p2, :p3, :p4, 1, 10, 1)",
+           c(0), task, c(7), c(3), c(2))
+        ' The panel keeps one DAO and reloads the grid through it after each action.
+        Dim dao = NewDao()
+        Dim Grid = Function() dao.GetListInventoty_RC_VO1(c(0), 0, 50, "").Single()
+        Assert.Equal("PE", Grid().TSK_STATE)
+        Service.SpTasksPriorityChange_All(CStr(task), 4, User)
+        dao.EnableTask(CStr(task), User)
+        Assert.Equal("AC", Grid().TSK_STATE)
+        Assert.Equal(4L, Grid().TSK_PRIORITY)
+        dao.CompleteTask(task, User)
+        Assert.Equal("CO", Grid().TSK_STATE)
     End Sub
 
     <Fact>
