@@ -32,13 +32,15 @@ LANGUAGE sql STABLE AS $$
 $$;
 
 -- A date read from a sheet cell: yyyy-mm-dd, or d/m/yyyy (m/d/yyyy when the second part can only
--- be a day), with an optional time. Blank gives NULL; anything else is an error.
+-- be a day), with an optional time (12-hour when followed by a. m. or p. m., as es-CO writes a date
+-- cell). Blank gives NULL; anything else is an error.
 CREATE FUNCTION pk_invt_main.fn_text_date(p_text varchar) RETURNS timestamp(0)
 LANGUAGE plpgsql IMMUTABLE AS $$
 DECLARE
     v_m text[];
     v_a int;
     v_b int;
+    v_h int;
 BEGIN
     IF p_text IS NULL OR btrim(p_text) = '' THEN
         RETURN NULL;
@@ -48,16 +50,20 @@ BEGIN
         RETURN make_timestamp(v_m[1]::int, v_m[2]::int, v_m[3]::int,
                               coalesce(v_m[4], '0')::int, coalesce(v_m[5], '0')::int, coalesce(v_m[6], '0')::int);
     END IF;
-    v_m := regexp_match(btrim(p_text), '^(\d{1,2})[/.-](\d{1,2})[/.-](\d{4})(?: (\d{1,2}):(\d{2})(?::(\d{2}))?)?');
+    v_m := regexp_match(btrim(p_text), '^(\d{1,2})[/.-](\d{1,2})[/.-](\d{4})(?: (\d{1,2}):(\d{2})(?::(\d{2}))?(?: ([ap])\. m\.)?)?');
     IF v_m IS NULL THEN
         RAISE EXCEPTION 'Fecha no valida: %', p_text;
     END IF;
     v_a := v_m[1]::int;
     v_b := v_m[2]::int;
-    IF v_b > 12 THEN
-        RETURN make_timestamp(v_m[3]::int, v_a, v_b, coalesce(v_m[4], '0')::int, coalesce(v_m[5], '0')::int, coalesce(v_m[6], '0')::int);
+    v_h := coalesce(v_m[4], '0')::int;
+    IF v_m[7] IS NOT NULL THEN
+        v_h := v_h % 12 + CASE v_m[7] WHEN 'p' THEN 12 ELSE 0 END;
     END IF;
-    RETURN make_timestamp(v_m[3]::int, v_b, v_a, coalesce(v_m[4], '0')::int, coalesce(v_m[5], '0')::int, coalesce(v_m[6], '0')::int);
+    IF v_b > 12 THEN
+        RETURN make_timestamp(v_m[3]::int, v_a, v_b, v_h, coalesce(v_m[5], '0')::int, coalesce(v_m[6], '0')::int);
+    END IF;
+    RETURN make_timestamp(v_m[3]::int, v_b, v_a, v_h, coalesce(v_m[5], '0')::int, coalesce(v_m[6], '0')::int);
 EXCEPTION WHEN datetime_field_overflow OR invalid_datetime_format THEN
     RAISE EXCEPTION 'Fecha no valida: %', p_text;
 END $$;

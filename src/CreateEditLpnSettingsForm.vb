@@ -102,7 +102,7 @@ Public Class CreateEditLpnSettingsForm
                 TxtDocument.Text = o.LST_DOCUMENT
                 TxtNote.Text = o.LST_NOTES
                 TxtState.Text = o.LST_STATE
-                TxtDate.Text = o.LST_DATE
+                TxtDate.Text = Format(o.LST_DATE, "dd/MM/yyyy")
                 LoadDatos(True)
 
             End If

@@ -22,7 +22,7 @@ Public Class QueryInventoryTaskForm
         o.INVT_TASK_ID = _Row!INVT_TASK_ID
         o.TSK_DESCRIPTION = _Row!TSK_DESCRIPTION
         o.INVT_LINES = _Row!INVT_LINES
-        o.USR_NAME = _Row!USR_NAME
+        o.USR_NAME = _Row!USR_NAME.ToString
         o.TSK_ELAPSED_TIME = _Row!TSK_ELAPSED_TIME
         o.INVT_COUNT = _Row!INVT_COUNT
         o.INVT_PROGRESS = _Row!INVT_PROGRESS

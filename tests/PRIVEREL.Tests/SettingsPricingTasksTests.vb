@@ -321,10 +321,11 @@ Public Class SettingsPricingTasksTests
         Dim id = Service.TinLpnSettingsSequence()
         Service.TinLpnSettingsInsert(New VIN_LPN_SETTINGS_VO1 With {.LST_ID = id, .LST_OWNER_ID = OwnerId, .LST_DEPOT_ID = DepotId, .LST_DOCUMENT = "NA-" & id, .LST_NOTES = Tag, .LST_DATE = Date.Today}, UserName)
         Dim uid = Service.TmtInterfaceItemsGetSecuence()
-        Dim sql = "INSERT INTO TIN_LPN_SETTINGS_LOADER (LSLD_PROCESS_ID, LSLD_LPNSETTING_ID, LSLD_LINE_IDX, LSLD_LPN_CODE, LSLD_LOCATION, LSLD_ITEM_SKU, LSLD_QTY, LSLD_CREATED_BY) " &
-                  "VALUES (:uid, :id, :line, :lpn, :loc, :sku, :qty, :usr)"
-        Db(sql, "uid", uid, "id", id, "line", 1, "lpn", "LA" & Tag, "loc", "R1" & Tag, "sku", "I" & Tag, "qty", 7D, "usr", UserName)
-        Db(sql, "uid", uid, "id", id, "line", 2, "lpn", "LA" & Tag, "loc", "R1" & Tag, "sku", "NO" & Tag, "qty", 1D, "usr", UserName)
+        Dim sql = "INSERT INTO TIN_LPN_SETTINGS_LOADER (LSLD_PROCESS_ID, LSLD_LPNSETTING_ID, LSLD_LINE_IDX, LSLD_LPN_CODE, LSLD_LOCATION, LSLD_ITEM_SKU, LSLD_ITEM_EXPIRY_DATE, LSLD_QTY, LSLD_CREATED_BY) " &
+                  "VALUES (:uid, :id, :line, :lpn, :loc, :sku, :expiry, :qty, :usr)"
+        ' A date cell as the wizard writes it in es-CO: day first, 12-hour time.
+        Db(sql, "uid", uid, "id", id, "line", 1, "lpn", "LA" & Tag, "loc", "R1" & Tag, "sku", "I" & Tag, "expiry", "15/03/2027 12:00:00 a. m.", "qty", 7D, "usr", UserName)
+        Db(sql, "uid", uid, "id", id, "line", 2, "lpn", "LA" & Tag, "loc", "R1" & Tag, "sku", "NO" & Tag, "expiry", Nothing, "qty", 1D, "usr", UserName)
 
         Dim inserted, read As Integer
         Service.InterfaceExecuteImportLpnSettings(uid, id, UserName, inserted, read)
@@ -335,6 +336,7 @@ Public Class SettingsPricingTasksTests
         Assert.Equal(5D, line.LSL_QTY_BEFORE)
         Assert.Equal(2D, line.LSL_QTY)
         Assert.Equal(7D, line.LSL_QTY_AFTER)
+        Assert.Equal(#2027-03-15#, line.LSL_ITEM_EXPIRY_DATE.Value)
         Dim log = Service.InterfaceGetLogImportLpnTransfer(uid, UserName).Single()
         Assert.Equal(2L, log.ILDRG_LINE)
         Assert.Contains("NO" & Tag, log.ILDRG_ERROR_MESSAGE)
