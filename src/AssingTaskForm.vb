@@ -463,9 +463,9 @@ Public Class AssingTaskForm
             If DGV.Name = "DgvByTaskType" Then
                 Me.SelectedColumnIndex = e.ColumnIndex
                 ' A click on the image column is redirected to the hidden LOG_LOG_TYPE column. Its
-                ' index is read from the first row, so this branch needs at least one row.
+                ' index is read from the grid's columns, so this works with no rows.
                 If DGV.Columns(SelectedColumnIndex).Name = "LOG_LOG_TYPE_IMG" Then
-                    SelectedColumnIndex = DGV.Rows(0).Cells("LOG_LOG_TYPE").ColumnIndex
+                    SelectedColumnIndex = DGV.Columns("LOG_LOG_TYPE").Index
                     ' Ascending toggles to Descending. None or Descending toggles to Ascending, so
                     ' the first click on a column sorts ascending.
                     DGV.Columns(Me.SelectedColumnIndex).HeaderCell.SortGlyphDirection = IIf(DGV.Columns(Me.SelectedColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
@@ -477,7 +477,7 @@ Public Class AssingTaskForm
             If DGV.Name = "DgvOnlyTerminal" Then
                 Me.SelectedColumnIndexOnlyTerminal = e.ColumnIndex
                 If DGV.Columns(SelectedColumnIndexOnlyTerminal).Name = "LOG_LOG_TYPE_IMG" Then
-                    SelectedColumnIndexOnlyTerminal = DGV.Rows(0).Cells("LOG_LOG_TYPE").ColumnIndex
+                    SelectedColumnIndexOnlyTerminal = DGV.Columns("LOG_LOG_TYPE").Index
                     DGV.Columns(Me.SelectedColumnIndexOnlyTerminal).HeaderCell.SortGlyphDirection = IIf(DGV.Columns(Me.SelectedColumnIndexOnlyTerminal).HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
                 Else
                     DGV.Columns(Me.SelectedColumnIndexOnlyTerminal).HeaderCell.SortGlyphDirection = IIf(DGV.Columns(Me.SelectedColumnIndexOnlyTerminal).HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
@@ -488,7 +488,7 @@ Public Class AssingTaskForm
             If DGV.Name = "DgvAllUsersConnected" Then
                 Me.SelectedColumnIndexConnected = e.ColumnIndex
                 If DGV.Columns(SelectedColumnIndexConnected).Name = "LOG_LOG_TYPE_IMG" Then
-                    SelectedColumnIndexConnected = DGV.Rows(0).Cells("LOG_LOG_TYPE").ColumnIndex
+                    SelectedColumnIndexConnected = DGV.Columns("LOG_LOG_TYPE").Index
                     DGV.Columns(Me.SelectedColumnIndexConnected).HeaderCell.SortGlyphDirection = IIf(DGV.Columns(Me.SelectedColumnIndexConnected).HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
                 Else
                     DGV.Columns(Me.SelectedColumnIndexConnected).HeaderCell.SortGlyphDirection = IIf(DGV.Columns(Me.SelectedColumnIndexConnected).HeaderCell.SortGlyphDirection = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
