@@ -66,12 +66,13 @@ Public Class CloseInventoryForm
             ' value.
             InventoryRCVO1 = inventariesDAO.CloseInventoryPreview(InstCode, SettingTypeId, _ctx.UserName)
         Catch ex As Exception
-            CCLUtilidades.ShowError(ex)
+            Throw
         End Try
     End Sub
 
     Private Sub mBW_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
         Try
+            If e.Error IsNot Nothing Then Throw e.Error
             ' Nothing means no preview has ever loaded, so the placeholder panel stays on top.
             If InventoryRCVO1 IsNot Nothing Then
                 DatagridControlCCL1.DataSource(Of VIN_INVT_SETTINGLINES_SIM_VO1)(InventoryRCVO1, InventoryRCVO1.Count)
