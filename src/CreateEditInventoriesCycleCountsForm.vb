@@ -13,6 +13,7 @@ Public Class CreateEditInventoriesCycleCountsForm
     Dim inventariesDAO As TmtInventoriesDao = Nothing
     Private _ctx As SWSecure.SecurityContext = Nothing
     Dim boolCargando As Boolean = True
+    Dim boolIniciado As Boolean = False
 
 
     Dim _Row As DataRow = Nothing
@@ -42,6 +43,8 @@ Public Class CreateEditInventoriesCycleCountsForm
     ''' Passes True to LoadDatos; the actions below pass False after changing a task.
     ''' </summary>
     Private Sub CreateEditInventoriesCycleCountsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        If boolIniciado Then Return
+        boolIniciado = True
 
         LoadColumnas()
 
