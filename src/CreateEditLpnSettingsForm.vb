@@ -461,7 +461,7 @@ Public Class CreateEditLpnSettingsForm
     Private Sub DatagridControlCCL_DalvodexAgregarClick(sender As Object, e As EventArgs) Handles DatagridControlCCL.CCLAgregarClick
 
         Dim RowNew As VIN_LPN_SETTINGSLINES_VO1
-        Dim Frm As NewSettingsLinesForm
+        Dim Frm As NewSettingsLinesForm = Nothing
         Try
             Frm = New NewSettingsLinesForm(ctx)
             RowNew = Frm.ShowDialog()
@@ -502,12 +502,14 @@ Public Class CreateEditLpnSettingsForm
                 ' and deleting look up.
                 RowNew.LSL_ID = SettingLinesCreate.LSL_ID
                 lines.Add(RowNew)
-                ' Rebinds from the local list, using its own count as the total, without asking
-                ' the service again.
-                DatagridControlCCL.DataSource(Of VIN_LPN_SETTINGSLINES_VO1)(lines, lines.Count)
+                ' Rebinds from the local list, taking the total from the service count for the
+                ' header.
+                DatagridControlCCL.DataSource(Of VIN_LPN_SETTINGSLINES_VO1)(lines, service.TinLpnSettingsLinesGetListCount(o.LST_ID))
             End If
         Catch Ex As Exception
             CCLUtilidades.ShowError(Ex)
+        Finally
+            If Frm IsNot Nothing Then Frm.Dispose()
         End Try
     End Sub
 
@@ -661,7 +663,7 @@ Public Class CreateEditLpnSettingsForm
         End Try
     End Sub
     Private Sub DatagridControlCCL_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DataTable) Handles DatagridControlCCL.CCLClickBotones
-        Dim Frm As InterfaceLpnSettingsMDI
+        Dim Frm As InterfaceLpnSettingsMDI = Nothing
         Try
             Select Case NombreBoton
                 Case "btnLpnSettingsImport"
@@ -673,6 +675,8 @@ Public Class CreateEditLpnSettingsForm
             End Select
         Catch Ex As Exception
             CCLUtilidades.ShowError(Ex)
+        Finally
+            If Frm IsNot Nothing Then Frm.Dispose()
         End Try
     End Sub
     Private Sub DatagridControlCCL_DalvodexConsultarDatos(dtgControl As CCLControls.CCLDatagridControl) Handles DatagridControlCCL.CCLConsultarDatos
