@@ -99,7 +99,7 @@ Public Class InterfaceItemPricingForm1
                     ' .xlsx opens through the ACE provider; every other accepted extension (only
                     ' .xls) goes through Jet.
                     If sFileExt.ToLower() = "xlsx" Then
-                        strconn = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                        strconn = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                     Else
                         strconn = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                     End If
