@@ -4,7 +4,7 @@ Public Class InterfaceItemPricingForm2
 
     Private ctx As SecurityContext
     Dim parametros As New Hashtable
-    Private lcp As List(Of ColumnProperty)
+    Private lcp As New List(Of ColumnProperty)
     Public t As System.Data.DataTable
     Private DataSource As System.Data.DataTable
     Public UId As String
@@ -67,7 +67,7 @@ Public Class InterfaceItemPricingForm2
                 If sFileExt = "xlsx" Then
                     ' xlsx goes through ACE and xls through Jet. HDR=Yes makes the first sheet row
                     ' the column names, so CountRegister counts data rows only.
-                    sConnection = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    sConnection = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                 Else
                     sConnection = "provider=Microsoft.Jet.OLEDB.4.0; data source=" + sFileName + "; Extended Properties=Excel 8.0;"
                 End If
@@ -220,7 +220,7 @@ Public Class InterfaceItemPricingForm2
             Call Initialize(ctx, parametros)
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -228,6 +228,12 @@ Public Class InterfaceItemPricingForm2
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+                Dim _mdiError As InterfaceItemPricingMDI = Me.ParentForm
+                _mdiError.BtnBack.Enabled = True
+                Exit Sub
+            End If
             ' Binding happens here, on the UI thread, after the worker has finished. If the file
             ' was missing or the type was not xls/xlsx, t keeps its earlier value, which may be
             ' Nothing.
