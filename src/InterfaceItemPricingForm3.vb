@@ -129,7 +129,13 @@ Public Class InterfaceItemPricingForm3
             ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
             proc.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             proc.Start()
-            proc.WaitForExit(QtyTime)
+            proc.BeginOutputReadLine()
+            proc.BeginErrorReadLine()
+            If QtyTime > 0 Then
+                proc.WaitForExit(QtyTime)
+            Else
+                proc.WaitForExit()
+            End If
             proc.Close()
             Dim watch = Stopwatch.StartNew()
             System.Threading.Thread.Sleep(1000)
