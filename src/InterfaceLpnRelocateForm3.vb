@@ -9,6 +9,7 @@ Public Class InterfaceLpnRelocateForm3
     Private texto As String
     Private textoErrorLog As String = String.Empty
     Private bad As Boolean = False
+    Private failed As Boolean = False
     Public Sub Initialize(ByRef _ctx As SWSecure.SecurityContext, ByVal Uid As String)
         ctx = _ctx
         Me.Uid = Uid
@@ -18,7 +19,7 @@ Public Class InterfaceLpnRelocateForm3
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
         Me.BtnViewBadFile.Text = Util.GetResxMessage("TmtInterface3ShowBadBtn")
         Me.GrpInfoProcess.Text = Util.GetResxMessage("TmtInterface3Step3Grb")
     End Sub
@@ -31,6 +32,7 @@ Public Class InterfaceLpnRelocateForm3
         TxtLog.Text = String.Empty
     End Sub
     Private Sub ExecuteSqlLoader()
+        failed = False
         Try
             Dim linea As String = String.Empty
 
@@ -84,6 +86,8 @@ Public Class InterfaceLpnRelocateForm3
             End If
 
         Catch ex As Exception
+            textoErrorLog = ex.Message
+            failed = True
             MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -108,8 +112,8 @@ Public Class InterfaceLpnRelocateForm3
                 Cmd = Command.Substring(0, SplitAt)
                 Args = Command.Substring(SplitAt + 1)
             End If
-            ' Allows 70 ms per data line, so 1,000 lines give 70,000 ms. A QtyLines of 0 gives 0
-            ' ms, and WaitForExit then returns at once without waiting.
+            ' Allows 70 ms per data line, so 1,000 lines give 70,000 ms. A QtyLines of 0 gives no
+            ' limit, and WaitForExit then waits until the loader exits.
             Dim Timeo As Long = 10 * 7 * QtyLines
 
             '' Set up the process info object.
@@ -130,8 +134,14 @@ Public Class InterfaceLpnRelocateForm3
             '' Start the process.
 
             p.Start()
+            p.BeginOutputReadLine()
+            p.BeginErrorReadLine()
 
-            p.WaitForExit(CInt(Timeo))
+            If Timeo > 0 Then
+                p.WaitForExit(CInt(Timeo))
+            Else
+                p.WaitForExit()
+            End If
 
 
             ' Close frees the process handle but does not end SQL*Loader, so the caller polls for
@@ -195,7 +205,7 @@ Public Class InterfaceLpnRelocateForm3
             Dim mdi As InterfaceLpnRelocateMDI
             mdi = DirectCast(Me.ParentForm, InterfaceLpnRelocateMDI)
             mdi.BtnBack.Enabled = True
-            mdi.BtnNext.Enabled = True
+            mdi.BtnNext.Enabled = Not failed
             BtnViewBadFile.Visible = bad
             BtnViewBadFile.Enabled = bad
         Catch ex As Exception
