@@ -64,6 +64,8 @@ Public Class InterfaceLpnRelocateMDI
 
                         _index += 1
                         'Segunda ventana.
+                        _forms(_index).Close()
+                        _forms(_index).Dispose()
                         _forms(_index) = New InterfaceLpnRelocateForm2(ctx, Uid, frm.GetParameters)        'Creación de formulario 2.
                         Dim frm2 = DirectCast(_forms(_index), InterfaceLpnRelocateForm2)
                         frm2.MdiParent = Me
