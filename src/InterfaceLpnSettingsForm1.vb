@@ -98,8 +98,8 @@ Public Class InterfaceLpnSettingsForm1
                 Dim Cnx As String = ""
                 If IsEnableFile(sFileExt) Then
 
-                    If sFileExt = "xlsx" Then
-                        Cnx = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    If sFileExt.ToLower = "xlsx" Then
+                        Cnx = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                     Else
                         Cnx = "provider=Microsoft.Jet.OLEDB.4.0; data source=" + sFileName + "; Extended Properties=Excel 8.0;"
 
