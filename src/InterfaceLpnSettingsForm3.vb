@@ -59,9 +59,9 @@ Public Class InterfaceLpnSettingsForm3
             ' Builds a user/password@//host:port/service connect string. {1} is one base name, so
             ' the log, bad and data files always sit side by side.
             Dim SqlLoader = _
-              String.Format(AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & _
+              AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & _
               AppConfiguration.Settings("NodeHost").Trim() & ":" & AppConfiguration.Settings("NodePort").Trim & _
-                                            "/" & AppConfiguration.Settings("NodeServiceName").Trim() & " CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", control_file_path, files)
+                                            "/" & AppConfiguration.Settings("NodeServiceName").Trim() & String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", control_file_path, files)
 
             ExecCommand(SqlLoader, iTime, Directory.GetCurrentDirectory() & "\Temp\")
 
@@ -133,7 +133,7 @@ Public Class InterfaceLpnSettingsForm3
         Using myProcess As New Process
             Dim cmd As String = "SQLLDR"
             ' Waits 70 ms per line, so 100 lines give 7000 ms. ExecuteSqlLoader passes 0, so
-            ' WaitForExit returns at once and the log polling does the waiting.
+            ' WaitForExit waits until the loader has exited.
             Dim WaitTime As Long = 70 * QtyLines
             myProcess.StartInfo = New ProcessStartInfo(cmd)
             myProcess.StartInfo.Arguments = Command
@@ -147,7 +147,13 @@ Public Class InterfaceLpnSettingsForm3
             myProcess.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             myProcess.Start()
 
-            myProcess.WaitForExit(WaitTime)
+            myProcess.BeginOutputReadLine()
+            myProcess.BeginErrorReadLine()
+            If WaitTime > 0 Then
+                myProcess.WaitForExit(WaitTime)
+            Else
+                myProcess.WaitForExit()
+            End If
             myProcess.Close()
             Dim w As Stopwatch = Stopwatch.StartNew()
             Threading.Thread.Sleep(1000)
