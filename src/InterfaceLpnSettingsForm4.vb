@@ -69,7 +69,7 @@ Public Class InterfaceLpnSettingsForm4
                 TextoLog += "Linea <" & vo.ILDRG_LINE.ToString & ">: " & vo.ILDRG_ERROR_MESSAGE & vbNewLine
             Next
         Catch ex As Exception
-            CCLControls.CCLUtilidades.ShowError(ex)
+            Throw
         End Try
     End Sub
 
@@ -77,6 +77,11 @@ Public Class InterfaceLpnSettingsForm4
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                CCLControls.CCLUtilidades.ShowError(e.Error)
+                CType(ParentForm, InterfaceLpnSettingsMDI).BtnNext.Enabled = True
+                Return
+            End If
             LblProccessedRegister.Visible = True
             LblRightRegister.Visible = True
             LblWrongRegister.Visible = True
