@@ -54,6 +54,9 @@ Public Class InterfaceLpnSettingsMDI
 
                     ' The placeholder from Load is replaced here, so step 2 always gets Uid, the
                     ' record id and the parameters gathered by step 1.
+                    Dim oldFrm2 As Form = _forms(_index)
+                    oldFrm2.Close()
+                    oldFrm2.Dispose()
                     _forms(_index) = New InterfaceLpnSettingsForm2(ctx, Uid, _LpnItemPricingId, frm.GetParameters())
                     Dim frm2 As InterfaceLpnSettingsForm2 = _forms(_index)
                     frm2.MdiParent = Me
@@ -135,7 +138,7 @@ Public Class InterfaceLpnSettingsMDI
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnSettingsInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnSettingsInterfaceNameFrm")
         Me.LblTitle.Text = Util.GetResxMessage("VinLpnSettingsInterfaceNameFrm")
         Me.BtnBack.Text = Util.GetResxMessage("VinLpnRelocateInterfaceBackBtn")
         Me.BtnNext.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNextBtn")
