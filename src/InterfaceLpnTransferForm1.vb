@@ -86,7 +86,7 @@ Public Class InterfaceLpnTransferForm1
                 If IsEnableFile(sFileExt) Then
                     ' Only "xlsx" uses ACE 12.0; "xls" uses Jet 4.0.
                     If sFileExt.ToLower = "xlsx" Then
-                        sConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                        sConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                     Else
                         sConnectionString = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                     End If
