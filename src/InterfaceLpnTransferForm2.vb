@@ -60,7 +60,7 @@ Public Class InterfaceLpnTransferForm2
                 Dim sSQL As String
                 Dim ds As DataSet
                 If sFileExt = "xlsx" Then
-                    oledbconnstring = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    oledbconnstring = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                 Else
                     oledbconnstring = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If
@@ -202,10 +202,11 @@ Public Class InterfaceLpnTransferForm2
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            ' This runs on the worker thread, and any exception is dropped here. The completed
-            ' handler still runs, possibly with t unset.
+            ' This runs on the worker thread. Any exception is passed on and reaches the completed
+            ' handler through e.Error.
             Initialize(ctx, parametros)
         Catch
+            Throw
         End Try
     End Sub
 
@@ -213,6 +214,12 @@ Public Class InterfaceLpnTransferForm2
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                Dim mdiOnError As InterfaceLpnTransferMDI = DirectCast(Me.ParentForm, InterfaceLpnTransferMDI)
+                mdiOnError.BtnBack.Enabled = True
+                MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+                Return
+            End If
             ' Binding creates the grid columns from t, so styling must come after this.
             DataGridView1.DataSource = t
             Dim interfaceItemsMDI As InterfaceLpnTransferMDI = DirectCast(Me.ParentForm, InterfaceLpnTransferMDI)
