@@ -126,7 +126,7 @@ Public Class InterfaceLpnTransferForm4
             Frm.BtnNext.Enabled = True
 
             'Registros correctos diferente a los seleccionados
-            If RegisterCount < InsertRows Then
+            If RegisterCount <> InsertRows Then
                 MessageBox.Show(Util.GetResxMessage("TmtProductsInterfaceInventoryStep4Error"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
