@@ -60,6 +60,8 @@ Public Class InterfaceLpnTransferMDI
                     _index += 1
                     ' Replaces the placeholder made in Load with a form built from step 1's
                     ' parameters; each forward pass from step 1 builds a fresh one.
+                    _forms(_index).Close()
+                    _forms(_index).Dispose()
                     _forms(_index) = New InterfaceLpnTransferForm2(ctx, Uid, form1.GetParameters())
                     Dim form2 As InterfaceLpnTransferForm2 = _forms(_index)
                     form2.MdiParent = Me
@@ -131,7 +133,7 @@ Public Class InterfaceLpnTransferMDI
         LblStep.Text = (_index + 1).ToString + Util.GetResxMessage("VinLpnTransferInterfaceOfLbl") & _forms.Count
     End Sub
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
         LblTitle.Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
         BtnBack.Text = Util.GetResxMessage("VinLpnTransferInterfaceBackBtn")
         BtnNext.Text = Util.GetResxMessage("VinLpnTransferInterfaceNextBtn")
