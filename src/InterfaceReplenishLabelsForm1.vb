@@ -96,10 +96,10 @@ Public Class InterfaceReplenishLabelsForm1
                 Dim ConStr As String = ""
 
                 If IsEnableFile(sFileExt) Then
-                    ' This comparison is case-sensitive, so only lowercase "xlsx" opens through
+                    ' This comparison ignores case, so "xlsx" in any case opens through
                     ' ACE and every other accepted extension goes through Jet.
-                    If sFileExt = "xlsx" Then
-                        ConStr = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    If sFileExt.ToLower = "xlsx" Then
+                        ConStr = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"";"
                     Else
                         ConStr = "provider=Microsoft.Jet.OLEDB.4.0; data source=" + sFileName + "; Extended Properties=Excel 8.0;"
                     End If
