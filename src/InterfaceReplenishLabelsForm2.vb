@@ -62,7 +62,7 @@ Public Class InterfaceReplenishLabelsForm2
                 If sFileExt = "xlsx" Then
                     ' HDR=Yes makes the first sheet row the column names. Those names go into the
                     ' file header and are the grid column names that ApplyCustomStyleDG1 looks up.
-                    ca = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    ca = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                 Else
                     ca = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If
@@ -211,17 +211,22 @@ Public Class InterfaceReplenishLabelsForm2
     End Sub
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            ' This runs on the worker thread. If it throws, t keeps its previous value and
-            ' RunWorkerCompleted still binds it and re-enables the buttons.
+            ' This runs on the worker thread. If it throws, the error reaches RunWorkerCompleted
+            ' through e.Error and nothing is bound.
             Initialize(ctx, parametros)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+                CType(Me.ParentForm, InterfaceReplenishLabelsMDI).BtnBack.Enabled = True
+                Return
+            End If
             DataGridView1.DataSource = t
             Dim pf As InterfaceReplenishLabelsMDI = Me.ParentForm
             pf.BtnBack.Enabled = True
