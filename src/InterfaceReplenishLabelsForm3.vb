@@ -150,7 +150,13 @@ Public Class InterfaceReplenishLabelsForm3
             _Process.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
 
             _Process.Start()
-            _Process.WaitForExit(CInt(_Timeout))
+            _Process.BeginOutputReadLine()
+            _Process.BeginErrorReadLine()
+            If _Timeout > 0 Then
+                _Process.WaitForExit(CInt(_Timeout))
+            Else
+                _Process.WaitForExit()
+            End If
             _Process.Close()
 
             Dim W As Stopwatch = Stopwatch.StartNew
