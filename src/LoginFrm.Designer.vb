@@ -142,7 +142,7 @@ Partial Class LoginFrm
         Me.PasswordTextBox.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.PasswordTextBox.Size = New System.Drawing.Size(128, 20)
         Me.PasswordTextBox.TabIndex = 17
-        Me.PasswordTextBox.Text = "dev++"
+        Me.PasswordTextBox.Text = ""
         '
         'UsernameTextBox
         '
@@ -150,7 +150,7 @@ Partial Class LoginFrm
         Me.UsernameTextBox.Name = "UsernameTextBox"
         Me.UsernameTextBox.Size = New System.Drawing.Size(128, 20)
         Me.UsernameTextBox.TabIndex = 14
-        Me.UsernameTextBox.Text = "developer"
+        Me.UsernameTextBox.Text = ""
         '
         'LblPassword
         '
