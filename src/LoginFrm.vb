@@ -158,7 +158,8 @@ Public Class LoginFrm
             End If
 
         Catch ex As Exception
-
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("Error; " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
 
