@@ -135,6 +135,7 @@ Public Class MainForm
             System.Environment.Exit(1)
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            If Not ctx.IsAuthenticated Then AppModule._LoginForm.ShowDialog()
         Finally
             Me.Cursor = Cursors.Default
         End Try
