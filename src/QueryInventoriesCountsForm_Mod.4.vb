@@ -372,7 +372,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                 Me.LoadTareas(True)
             End If
         Catch ex As Exception
-            Debug.WriteLine(ex.Message)
+            CCLUtilidades.ShowError(ex)
         Finally
             Cursor.Current = Cursors.Default
         End Try
