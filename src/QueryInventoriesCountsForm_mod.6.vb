@@ -202,6 +202,8 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                 ' below on the left.
                 PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
                 PicBarcode.Image.Save(JPGFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                PicBarcode.Image.Dispose()
+                PicBarcode.Dispose()
 
                 ' Paths are keyed by selection index. The ContainsValue check keeps a path from
                 ' being added twice.
@@ -348,6 +350,8 @@ Partial Public Class QueryInventoriesCountsForm_Mod
                 barcodeGen.LabelPosition = LabelPositions.BOTTOMLEFT
                 PicBarcode.Image = barcodeGen.Encode(BarcodeLib.TYPE.CODE128, DatagridControlCCLTareas.CCLDataGridView.SelectedRows.Item(indexRow).Cells("INVT_TASK_ID").Value.ToString(), Color.Black, Color.White, 150, 70)
                 PicBarcode.Image.Save(JPGFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                PicBarcode.Image.Dispose()
+                PicBarcode.Dispose()
 
                 If (Not htImages.ContainsValue(JPGFile)) Then
                     htImages.Add(indexRow, JPGFile)
