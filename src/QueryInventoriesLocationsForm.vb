@@ -280,7 +280,7 @@ Public Class QueryInventoriesLocationsForm
   ''' </summary>
   Private Sub txtPasillo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPasillo.TextChanged, txtColumna.TextChanged, txtAltura.TextChanged, txtProfundidad.TextChanged
     Try
-      If boolCaracteresValidos Then
+      If boolCaracteresValidos OrElse sender Is txtColumna OrElse sender Is txtProfundidad Then
         LoadLocationsByTaskId(True)
       End If
     Catch ex As Exception
