@@ -7,6 +7,7 @@ Public Class QueryInventoryTaskForm
     Private ServiceMain As IServiceMain = New ServiceMain()
     Private _Row As DataRow = Nothing
     Private o As VIN_INVENTORY_TASKS_VO2
+    Private _SkipActivatedRefresh As Boolean = False
     Public Sub New(ByRef context As InventoryContext, _ctx As SWSecure.SecurityContext, Row As DataRow)
         ' Llamada necesaria para el diseñador.
         InitializeComponent()
@@ -44,6 +45,10 @@ Public Class QueryInventoryTaskForm
     ''' rebuilds the report.
     ''' </summary>
     Private Sub CreateEditLpnSettingsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        If _SkipActivatedRefresh Then
+            _SkipActivatedRefresh = False
+            Return
+        End If
         Try
             Me.RefreshReport(True)
         Catch ex As Exception
@@ -153,6 +158,7 @@ Public Class QueryInventoryTaskForm
             Catch ex As Exception
                 ' Errors are shown here and not rethrown, so a failed refresh leaves the form
                 ' open.
+                _SkipActivatedRefresh = True
                 MessageBox.Show("Error, " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
         Finally
