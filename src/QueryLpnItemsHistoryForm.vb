@@ -112,10 +112,10 @@ Public Class QueryLpnItemsHistoryForm
             Else
                 Dim date_value As DateTime
                 Dim date_text As String = String.Empty
-                ' The typed value must be accepted by the current culture here and then parsed
-                ' again as day/month/year below. The service receives it as yyyyMMdd, so a
+                ' The typed value must be accepted as day/month/year here and is then parsed
+                ' again the same way below. The service receives it as yyyyMMdd, so a
                 ' day-first entry has its three parts reversed into year, month, day.
-                If (Date.TryParse(MktDate.Text, date_value)) Then
+                If (Date.TryParseExact(MktDate.Text, "dd/MM/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, date_value)) Then
                     Dim dv As DateTime = Date.ParseExact(MktDate.Text, "dd/MM/yyyy", CultureInfo.InvariantCulture)
                     date_text = dv.ToString("yyyyMMdd")
                 Else
