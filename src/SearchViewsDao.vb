@@ -97,7 +97,7 @@ Public Class SearchViewsDao
         Try
             Dim QueryResult = (From o In Context.TLY_TRAFFIC_AREAS
                                Join sec In Context.TLY_SECTIONS On o.TRA_SECTION_ID Equals sec.SEC_ID
-                               Where o.TRA_CODE.ToUpper.Contains(Code.ToUpper) AndAlso
+                               Where o.TRA_CODE.ToUpper = Code.ToUpper AndAlso
                                  o.TRA_DELETED = "N" AndAlso
                                  sec.SEC_DEPOT_ID = DepotId
                                Select o).FirstOrDefault
