@@ -688,7 +688,8 @@ Public Class ServiceMain
                 Dim dao As New SearchViewsDao(ctx)
                 Return dao.GetByCodeTlyPlataforms(DepotId, Code)
             End Using
-        Catch
+        Catch ex As Exception
+            Throw
         End Try
     End Function
 #End Region
