@@ -20,9 +20,9 @@ Public Class TinLpnSettingsDao
     '''<returns>The matching records of the requested page</returns>
     Public Function GetList(LstOwnerId As Long, LstDepotId As Long, LstDocument As String, LstNotes As String, LstState As String, LstDate As Date, Skip As Long, Take As Long, SortExpression As String) As List(Of VIN_LPN_SETTINGS_VO1)
         Try
-            ' Owner and depot must match exactly here. A Nothing string filter or an unset Date
+            ' An owner or depot of 0 drops that condition here. A Nothing string filter or an unset Date
             ' (its default value) drops that condition.
-            Dim list = (From o In Context.VIN_LPN_SETTINGS_VO1 Where o.LST_OWNER_ID = LstOwnerId And o.LST_DEPOT_ID = LstDepotId _
+            Dim list = (From o In Context.VIN_LPN_SETTINGS_VO1 Where (o.LST_OWNER_ID = LstOwnerId Or LstOwnerId = 0) And (o.LST_DEPOT_ID = LstDepotId Or LstDepotId = 0) _
                             And (o.LST_DOCUMENT = LstDocument Or String.IsNullOrEmpty(LstDocument)) And (o.LST_NOTES = LstNotes Or String.IsNullOrEmpty(LstNotes)) _
                             And (o.LST_DATE = LstDate Or LstDate = Nothing) _
                             And (o.LST_STATE = LstState Or LstState Is Nothing)
