@@ -164,8 +164,8 @@ Public Class TinLpnitemsDao
             Dim fn As String
             fn = "SELECT COLUMN_VALUE FROM TABLE(PK_PRINT_DPL.FN_GET_LPNITEM_LABELS (:P_OWNER_ID, :P_KEYS))"
             Dim DbConnection As OracleConnection = Context.Database.Connection
-            ' The Using block disposes the context's own connection once the labels are read.
-            Using DbConnection
+            ' The context's own connection is closed once the labels are read.
+            Try
                 Context.Database.Connection.Open()
                 Dim Cmd As New OracleCommand(fn, Context.Database.Connection)
                 Cmd.CommandType = CommandType.Text
@@ -184,7 +184,9 @@ Public Class TinLpnitemsDao
                     Result.Add(Dr("COLUMN_VALUE").ToString())
                 End While
                 Return Result
-            End Using
+            Finally
+                DbConnection.Close()
+            End Try
         Catch ex As Exception
             Throw
         End Try
