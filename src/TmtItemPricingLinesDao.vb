@@ -86,7 +86,7 @@ Public Class TmtItemPricingLinesDao
             Context.PK_INVT_MAIN_SP_TMT_ITEM_PRICINGLINES_DEL(ItplId, UName, result)
             If result.Value <> "EXIT_SUCCESS" Then Throw New Exception(result.Value)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
