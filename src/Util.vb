@@ -29,9 +29,10 @@ Public Class Util
             Throw New ArgumentException("Invalid sequence name.", "Name")
         End If
         Dim Query As String = String.Format("SELECT {0}.NEXTVAL FROM DUAL", Name)
-        Dim Enm = Context.Database.SqlQuery(Of Long)(Query).GetEnumerator
-        Enm.MoveNext()
-        Return Enm.Current
+        Using Enm = Context.Database.SqlQuery(Of Long)(Query).GetEnumerator
+            Enm.MoveNext()
+            Return Enm.Current
+        End Using
     End Function
 
     ''' <summary>
@@ -54,9 +55,10 @@ Public Class Util
     ''' </summary>
     Public Shared Function GetCurrentDate(ByRef Context As InventoryContext) As Date
         Dim Query As String = "SELECT CURRENT_DATE FROM DUAL"
-        Dim Enm = Context.Database.SqlQuery(Of Date)(Query).GetEnumerator
-        Enm.MoveNext()
-        Return Enm.Current
+        Using Enm = Context.Database.SqlQuery(Of Date)(Query).GetEnumerator
+            Enm.MoveNext()
+            Return Enm.Current
+        End Using
     End Function
 
     ''' <summary>
@@ -337,7 +339,7 @@ Public Class Util
     Public Shared Function ValidarFecha(Dia As Integer, Mes As Integer, Anio As Integer) As Boolean
         Try
             Dim D As Integer = DateTime.DaysInMonth(Anio, Mes)
-            If Dia <= D Then
+            If Dia >= 1 AndAlso Dia <= D Then
                 Return True
             Else
                 Return False
