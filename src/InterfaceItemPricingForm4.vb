@@ -26,7 +26,7 @@ Public Class InterfaceItemPricingForm4
     End Sub
 
     Private Sub SetResources()
-        Name = Util.GetResxMessage("VinItemPricingInterfaceNameFrm")
+        Text = Util.GetResxMessage("VinItemPricingInterfaceNameFrm")
         GpvEventLog.Text = Util.GetResxMessage("VinLpnRelocateInterface4EventLogGpb")
         LblProccessedRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4ProccessedRegisterLbl")
         LblRightRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4RightRegisterLbl")

@@ -122,7 +122,7 @@ Public Class InterfaceItemPricingMDI
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinItemPricingInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinItemPricingInterfaceNameFrm")
         Me.LblTitle.Text = Util.GetResxMessage("VinItemPricingInterfaceNameFrm")
         Me.BtnBack.Text = Util.GetResxMessage("VinLpnRelocateInterfaceBackBtn")
         Me.BtnNext.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNextBtn")

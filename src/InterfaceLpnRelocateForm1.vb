@@ -13,7 +13,7 @@ Public Class InterfaceLpnRelocateForm1
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
         BtnReview.Text = Util.GetResxMessage("AppReviewBtn")
         GrpSelectFile.Text = Util.GetResxMessage("VinLpnRelocateInterfaceGrpSelectFileLbl")
         LblInfoFiles.Text = Util.GetResxMessage("VinLpnRelocateInterfaceInfoFilesLbl")

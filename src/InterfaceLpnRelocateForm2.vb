@@ -39,7 +39,7 @@ Public Class InterfaceLpnRelocateForm2
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
     End Sub
 
     Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated

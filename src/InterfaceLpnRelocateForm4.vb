@@ -29,7 +29,7 @@ Public Class InterfaceLpnRelocateForm4
 #Region "Private Methods/Functions"
     Private Sub SetResources()
         'Se dan valores a los literales o nombres de los controles de acuerdo al lenguaje seleccionado
-        Me.Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
         GpvEventLog.Text = Util.GetResxMessage("VinLpnRelocateInterface4EventLogGpb")
         LblProccessedRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4ProccessedRegisterLbl")
         LblRightRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4RightRegisterLbl")

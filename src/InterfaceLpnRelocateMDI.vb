@@ -143,7 +143,7 @@ Public Class InterfaceLpnRelocateMDI
     '     Rutinas para aplicar los recursos de la aplicación.
     '-------------------------------------------------------------------------------------
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
         LblTitle.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
         BtnBack.Text = Util.GetResxMessage("VinLpnRelocateInterfaceBackBtn")
         BtnNext.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNextBtn")

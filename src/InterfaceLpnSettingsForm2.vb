@@ -40,7 +40,7 @@ Public Class InterfaceLpnSettingsForm2
     End Sub
 
     Private Sub SetResources()
-        Name = Util.GetResxMessage("VinLpnSettingsInterfaceNameFrm")
+        Text = Util.GetResxMessage("VinLpnSettingsInterfaceNameFrm")
     End Sub
 
     Private Sub InterfaceLpnSettingsForm2_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated

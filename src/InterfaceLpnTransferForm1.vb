@@ -22,7 +22,7 @@ Public Class InterfaceLpnTransferForm1
         SetResources()
     End Sub
     Private Sub SetResources()
-        Name = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
+        Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
         BtnReview.Text = Util.GetResxMessage("AppReviewBtn")
         GrpSelectFile.Text = Util.GetResxMessage("VinLpnTransferInterfaceGrpSelectFileLbl")
         LblInfoFiles.Text = Util.GetResxMessage("VinLpnTransferInterfaceInfoFilesLbl")

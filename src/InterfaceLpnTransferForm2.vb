@@ -48,7 +48,7 @@ Public Class InterfaceLpnTransferForm2
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
     End Sub
     Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Me.WindowState = FormWindowState.Maximized

@@ -23,7 +23,7 @@ Public Class InterfaceLpnTransferForm3
     End Sub
 
     Private Sub SetResources()
-        Me.Name = GetResxMessage("VinLpnTransferInterfaceNameFrm")
+        Me.Text = GetResxMessage("VinLpnTransferInterfaceNameFrm")
         BtnViewBadFile.Text = GetResxMessage("TmtInterface3ShowBadBtn")
         GrpInfoProcess.Text = GetResxMessage("TmtInterface3Step3Grb")
     End Sub

@@ -29,7 +29,7 @@ Public Class InterfaceLpnTransferForm4
 
     Private Sub SetResources()
 
-        Me.Name = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
         GpvEventLog.Text = Util.GetResxMessage("VinLpnTransferInterface4EventLogGpb")
         LblProccessedRegister.Text = Util.GetResxMessage("VinLpnTransferInterface4ProccessedRegisterLbl")
         LblRightRegister.Text = Util.GetResxMessage("VinLpnTransferInterface4RightRegisterLbl")

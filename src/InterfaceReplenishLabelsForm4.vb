@@ -25,7 +25,7 @@ Public Class InterfaceReplenishLabelsForm4
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinReplenishLabelsInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinReplenishLabelsInterfaceNameFrm")
         GpvEventLog.Text = Util.GetResxMessage("VinLpnRelocateInterface4EventLogGpb")
         LblProccessedRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4ProccessedRegisterLbl")
         LblRightRegister.Text = Util.GetResxMessage("VinLpnRelocateInterface4RightRegisterLbl")

@@ -115,7 +115,7 @@ Public Class InterfaceReplenishLabelsMDI
     End Sub
 
     Private Sub SetResources()
-        Me.Name = Util.GetResxMessage("VinReplenishLabelsInterfaceNameFrm")
+        Me.Text = Util.GetResxMessage("VinReplenishLabelsInterfaceNameFrm")
         LblTitle.Text = Util.GetResxMessage("VinReplenishLabelsInterfaceNameFrm")
         BtnBack.Text = Util.GetResxMessage("VinLpnRelocateInterfaceBackBtn")
         BtnNext.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNextBtn")
