@@ -55,6 +55,8 @@ Public Class InterfaceItemPricingMDI
 
                     ' The placeholder from Load is replaced here, so step 2 always gets Uid, the
                     ' pricing id and the parameters gathered by step 1.
+                    _forms(_index).Close()
+                    _forms(_index).Dispose()
                     _forms(_index) = New InterfaceItemPricingForm2(ctx, Uid, _ItemPricingId, frm.GetParameters())
                     Dim frm2 As InterfaceItemPricingForm2 = _forms(_index)
                     frm2.MdiParent = Me

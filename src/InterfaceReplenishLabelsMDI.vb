@@ -52,6 +52,8 @@ Public Class InterfaceReplenishLabelsMDI
                     _index += 1
                     ' Replaces the placeholder made in Load with a form built from step 1's
                     ' parameters.
+                    _forms(_index).Close()
+                    _forms(_index).Dispose()
                     _forms(_index) = New InterfaceReplenishLabelsForm2(ctx, Uid, form1.GetParameters())
                     Dim form2 As InterfaceReplenishLabelsForm2 = _forms(_index)
                     form2.MdiParent = Me
