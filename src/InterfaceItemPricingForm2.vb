@@ -64,7 +64,7 @@ Public Class InterfaceItemPricingForm2
         Try
             If IO.File.Exists(sFileName) Then
                 Dim sConnection As String = ""
-                If sFileExt = "xlsx" Then
+                If sFileExt.ToLower = "xlsx" Then
                     ' xlsx goes through ACE and xls through Jet. HDR=Yes makes the first sheet row
                     ' the column names, so CountRegister counts data rows only.
                     sConnection = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" + sFileName + "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""

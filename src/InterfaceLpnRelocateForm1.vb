@@ -79,7 +79,7 @@ Public Class InterfaceLpnRelocateForm1
                 Dim connstring As String = ""
 
                 If IsEnableFile(sFileExt) Then
-                    If sFileExt = "xlsx" Then
+                    If sFileExt.ToLower = "xlsx" Then
                         'Nueva funcionalidad para ver *.xlsx Office 2012
                         connstring = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                     Else

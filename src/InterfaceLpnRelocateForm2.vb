@@ -51,10 +51,10 @@ Public Class InterfaceLpnRelocateForm2
                 Dim ConexionStr As String = ""
 
 
-                If sFileExt = "xlsx" Then
+                If sFileExt.ToLower = "xlsx" Then
                     ' ACE reads xlsx and Jet reads xls. With HDR=Yes the first sheet row supplies
                     ' the column names, so CountRegister counts data rows only.
-                    ConexionStr = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=Excel 12.0 xml;Excel 12.0 Xml; HDR=Yes"
+                    ConexionStr = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                 Else
                     ConexionStr = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"
                 End If

@@ -59,7 +59,7 @@ Public Class InterfaceLpnTransferForm2
                 Dim oledbconnstring As String = ""
                 Dim sSQL As String
                 Dim ds As DataSet
-                If sFileExt = "xlsx" Then
+                If sFileExt.ToLower = "xlsx" Then
                     oledbconnstring = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
                 Else
                     oledbconnstring = "provider=Microsoft.Jet.OLEDB.4.0; data source=" & sFileName & "; Extended Properties=Excel 8.0;"

@@ -59,7 +59,7 @@ Public Class InterfaceReplenishLabelsForm2
             If System.IO.File.Exists(sFileName) Then
 
                 Dim ca As String = ""
-                If sFileExt = "xlsx" Then
+                If sFileExt.ToLower = "xlsx" Then
                     ' HDR=Yes makes the first sheet row the column names. Those names go into the
                     ' file header and are the grid column names that ApplyCustomStyleDG1 looks up.
                     ca = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sFileName & "; Extended Properties=""Excel 12.0 Xml;HDR=Yes"""
