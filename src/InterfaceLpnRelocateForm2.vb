@@ -4,7 +4,7 @@ Imports SWSecure
 Public Class InterfaceLpnRelocateForm2
     Private ctx As SecurityContext
     Private parametros As New Hashtable
-    Private lcp As List(Of ColumnProperty)
+    Private lcp As New List(Of ColumnProperty)
     Public t As DataTable
     Dim DataSource As DataTable
     Public UId As String

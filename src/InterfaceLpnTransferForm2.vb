@@ -7,7 +7,7 @@ Public Class InterfaceLpnTransferForm2
 
     Private ctx As SecurityContext
     Dim parametros As New Hashtable
-    Dim lcp As List(Of ColumnProperty)
+    Dim lcp As New List(Of ColumnProperty)
     Public t As DataTable
     Dim DataSource As DataTable
     Public UId As String

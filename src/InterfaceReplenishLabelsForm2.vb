@@ -5,7 +5,7 @@ Public Class InterfaceReplenishLabelsForm2
 
     Private ctx As SWSecure.SecurityContext
     Private parametros As Hashtable = New Hashtable
-    Private lcp As List(Of ColumnProperty)
+    Private lcp As New List(Of ColumnProperty)
     Public t As DataTable
     Private DataSource As DataTable
     Public UId As String
