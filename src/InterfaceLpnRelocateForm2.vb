@@ -215,11 +215,11 @@ Public Class InterfaceLpnRelocateForm2
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            ' Any error from reading is caught here, so RunWorkerCompleted still runs and
-            ' re-enables the parent's Back and Next buttons.
+            ' Any error from reading is passed on and reaches RunWorkerCompleted through e.Error.
             Initialize(ctx, parametros)
 
         Catch
+            Throw
         End Try
     End Sub
 
@@ -227,6 +227,11 @@ Public Class InterfaceLpnRelocateForm2
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                DirectCast(Me.ParentForm, InterfaceLpnRelocateMDI).BtnBack.Enabled = True
+                MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+                Return
+            End If
             DataGridView1.DataSource = t
 
             DirectCast(Me.ParentForm, InterfaceLpnRelocateMDI).BtnBack.Enabled = True

@@ -139,12 +139,18 @@ Public Class InterfaceLpnSettingsForm2
         Try
             Call Initialize(ctx, parametros)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         LoadingCircle1.Visible = False
         LoadingCircle1.Active = False
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            CType(Me.ParentForm, InterfaceLpnSettingsMDI).BtnBack.Enabled = True
+            Exit Sub
+        End If
         Me.DataGridView1.DataSource = t
 
         Dim _mdi As InterfaceLpnSettingsMDI = Me.ParentForm
