@@ -46,7 +46,7 @@ Public Class InterfaceItemPricingForm3
             ' Log, bad and data files share one base path with different extensions. With Uid "42"
             ' they are Temp\item_pricinglines_42.log, .bad and .csv. The connect string takes the
             ' form user/password@//host:port/service.
-            CommandSQL = String.Format("SQLLDR " + AppConfiguration.Settings.Item("NodeUserName").Trim() + "/" + AppConfiguration.Settings.Item("NodePassword").Trim() + "@//" + AppConfiguration.Settings.Item("NodeHost").Trim() + ":" + AppConfiguration.Settings.Item("NodePort").Trim() + "/" + AppConfiguration.Settings.Item("NodeServiceName").Trim() + " CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", strCurrentDir, files)
+            CommandSQL = "SQLLDR " + AppConfiguration.Settings.Item("NodeUserName").Trim() + "/" + AppConfiguration.Settings.Item("NodePassword").Trim() + "@//" + AppConfiguration.Settings.Item("NodeHost").Trim() + ":" + AppConfiguration.Settings.Item("NodePort").Trim() + "/" + AppConfiguration.Settings.Item("NodeServiceName").Trim() + String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", strCurrentDir, files)
             ExecCommand(CommandSQL, Lines, Directory.GetCurrentDirectory() + "\Temp\")
 
             Dim watch = Stopwatch.StartNew()

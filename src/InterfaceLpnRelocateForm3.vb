@@ -42,7 +42,7 @@ Public Class InterfaceLpnRelocateForm3
             AppModule.InitializeAppConfiguration()
             ' {1} is one base path for the log, bad and data files. For Uid "42" these are
             ' Temp\lpn_relocate_42.log, .bad and .csv.
-            Dim strCmd As String = String.Format("SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & AppConfiguration.Settings("NodeHost").Trim() & ":" & AppConfiguration.Settings("NodePort").Trim() & "/" & AppConfiguration.Settings("NodeServiceName").Trim() & " CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", path, files)
+            Dim strCmd As String = "SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & AppConfiguration.Settings("NodeHost").Trim() & ":" & AppConfiguration.Settings("NodePort").Trim() & "/" & AppConfiguration.Settings("NodeServiceName").Trim() & String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", path, files)
             ExecCommand(strCmd, lineas, Directory.GetCurrentDirectory() + "\Temp\")
             Dim SW1 As Stopwatch = System.Diagnostics.Stopwatch.StartNew()
             Thread.Sleep(0)

@@ -45,12 +45,12 @@ Public Class InterfaceLpnTransferForm3
             '***************************************************************************************************************
             AppModule.InitializeAppConfiguration() 'update
             '***************************************************************************************************************
-            Dim command As String = String.Format("SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() &
+            Dim command As String = "SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() &
                                       "/" & AppConfiguration.Settings("NodePassword").Trim() &
                                       "@//" & AppConfiguration.Settings("NodeHost").Trim() &
                                       ":" & AppConfiguration.Settings("NodePort").Trim() &
                                       "/" & AppConfiguration.Settings("NodeServiceName").Trim() &
-                                      " CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", controlFile, Files)
+                                      String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", controlFile, Files)
             ' qtyLines is always 0 here, so the timeout below is 70 * 0 = 0 ms and the wait
             ' returns at once; the log checks that follow wait for the load instead.
             ExecCommand(command, qtyLines, IO.Directory.GetCurrentDirectory & "\Temp\")

@@ -58,7 +58,7 @@ Public Class InterfaceReplenishLabelsForm3
             Dim QtyLines As Long = 0
 
             AppModule.InitializeAppConfiguration()
-            Dim commandToExecute As String = String.Format("SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & AppConfiguration.Settings("NodeHost").Trim() & ":" & AppConfiguration.Settings("NodePort").Trim() & "/" & AppConfiguration.Settings("NodeServiceName").Trim() & " CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", control, files)
+            Dim commandToExecute As String = "SQLLDR " & AppConfiguration.Settings("NodeUserName").Trim() & "/" & AppConfiguration.Settings("NodePassword").Trim() & "@//" & AppConfiguration.Settings("NodeHost").Trim() & ":" & AppConfiguration.Settings("NodePort").Trim() & "/" & AppConfiguration.Settings("NodeServiceName").Trim() & String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", control, files)
 
             ' The working directory is Temp, so any relative output from the command lands beside
             ' the data files.
