@@ -51,8 +51,8 @@ Public Class InterfaceLpnTransferForm3
                                       ":" & AppConfiguration.Settings("NodePort").Trim() &
                                       "/" & AppConfiguration.Settings("NodeServiceName").Trim() &
                                       String.Format(" CONTROL='{0}' LOG='{1}.log' BAD='{1}.bad' DATA='{1}.csv'", controlFile, Files)
-            ' qtyLines is always 0 here, so the timeout below is 70 * 0 = 0 ms and the wait
-            ' returns at once; the log checks that follow wait for the load instead.
+            ' qtyLines is always 0 here, so the wait below has no limit and lasts until the
+            ' loader exits.
             ExecCommand(command, qtyLines, IO.Directory.GetCurrentDirectory & "\Temp\")
 
             Dim sw As System.Diagnostics.Stopwatch
@@ -131,7 +131,13 @@ Public Class InterfaceLpnTransferForm3
             ' GetFullPath gives '/' for '\' under Mono (MONO_IOMAP): no process starts in a '\' folder.
             pProcess.StartInfo.WorkingDirectory = IO.Path.GetFullPath(Path)
             pProcess.Start()
-            pProcess.WaitForExit(CInt(Timeout))
+            pProcess.BeginOutputReadLine()
+            pProcess.BeginErrorReadLine()
+            If Timeout > 0 Then
+                pProcess.WaitForExit(CInt(Timeout))
+            Else
+                pProcess.WaitForExit()
+            End If
             ' Close frees the handle only; a still running process keeps going.
             pProcess.Close()
 
