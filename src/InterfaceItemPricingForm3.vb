@@ -8,6 +8,7 @@ Public Class InterfaceItemPricingForm3
     Private texto As String
     Private textoErrorLog As String = String.Empty
     Private bad As Boolean = False
+    Private failed As Boolean = False
     Public Sub Initialize(ByRef _ctx As SWSecure.SecurityContext, Uid As String)
         ctx = _ctx
         Me.Uid = Uid
@@ -32,6 +33,7 @@ Public Class InterfaceItemPricingForm3
     End Sub
 
     Private Sub ExecuteSqlLoader()
+        failed = False
         Try
             Dim Lines As Long
             Dim CommandSQL As String
@@ -90,6 +92,8 @@ Public Class InterfaceItemPricingForm3
 
             End If
         Catch ex As Exception
+            textoErrorLog = ex.Message
+            failed = True
             MessageBox.Show(ex.Message(), "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -196,7 +200,7 @@ Public Class InterfaceItemPricingForm3
             _frmMain = Me.ParentForm
 
             _frmMain.BtnBack.Enabled = True
-            _frmMain.BtnNext.Enabled = True
+            _frmMain.BtnNext.Enabled = Not failed
 
             BtnViewBadFile.Visible = bad
             BtnViewBadFile.Enabled = bad

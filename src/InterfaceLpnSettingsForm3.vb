@@ -16,6 +16,7 @@ Public Class InterfaceLpnSettingsForm3
     Private texto As String
     Private textoErrorLog As String = String.Empty
     Private bad As Boolean = False
+    Private failed As Boolean = False
 
     ''' <summary>
     ''' Uid must be assigned before StartWorker1, because the worker builds the Temp file names from
@@ -47,6 +48,7 @@ Public Class InterfaceLpnSettingsForm3
     End Sub
 
     Private Sub ExecuteSqlLoader()
+        failed = False
         Try
             Dim control_file_path As String = String.Empty
 
@@ -109,6 +111,8 @@ Public Class InterfaceLpnSettingsForm3
             End If
 
         Catch ex As Exception
+            textoErrorLog = ex.Message
+            failed = True
             MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -225,7 +229,7 @@ Public Class InterfaceLpnSettingsForm3
 
             ParentForm = CType(Me.ParentForm, InterfaceLpnSettingsMDI)
             ParentForm.BtnBack.Enabled = True
-            ParentForm.BtnNext.Enabled = True
+            ParentForm.BtnNext.Enabled = Not failed
             BtnViewBadFile.Visible = bad
             BtnViewBadFile.Enabled = bad
         Catch ex As Exception

@@ -12,6 +12,7 @@ Public Class InterfaceLpnTransferForm3
     Private texto As String
     Private textoErrorLog As String = String.Empty
     Private bad As Boolean = False
+    Private failed As Boolean = False
 
 
     Public Sub Initialize(ByRef _ctx As SWSecure.SecurityContext, ByVal Uid As String)
@@ -35,6 +36,7 @@ Public Class InterfaceLpnTransferForm3
     End Sub
 
     Private Sub ExecuteSqlLoader()
+        failed = False
         Try
             Dim sqlldrCmd As String = String.Empty
             Dim controlFile As String = IO.Directory.GetCurrentDirectory & "\Resources\lpn_transfer.ctl"
@@ -95,6 +97,8 @@ Public Class InterfaceLpnTransferForm3
                 textoErrorLog = GetResxMessage("TmtOwnersTplNotLogLbl")
             End If
         Catch ex As Exception
+            textoErrorLog = ex.Message
+            failed = True
             MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -224,7 +228,7 @@ Public Class InterfaceLpnTransferForm3
 
             Dim parentT As InterfaceLpnTransferMDI = CType(Me.ParentForm, InterfaceLpnTransferMDI)
             parentT.BtnBack.Enabled = True
-            parentT.BtnNext.Enabled = True
+            parentT.BtnNext.Enabled = Not failed
             ' The button is shown and enabled only if a .bad file existed after the load.
             BtnViewBadFile.Visible = bad
             BtnViewBadFile.Enabled = bad

@@ -13,6 +13,7 @@ Public Class InterfaceReplenishLabelsForm3
     Dim texto As String
     Dim textoErrorLog As String = String.Empty
     Dim bad As Boolean = False
+    Dim failed As Boolean = False
 
     ''' <summary>
     ''' Inicializa los datos del contexto.
@@ -48,6 +49,7 @@ Public Class InterfaceReplenishLabelsForm3
     End Sub
 
     Private Sub ExecuteSqlLoader()
+        failed = False
         Try
 
             ' Paths depend on the current directory, not on the executable's folder.
@@ -112,6 +114,8 @@ Public Class InterfaceReplenishLabelsForm3
 
 
         Catch ex As Exception
+            textoErrorLog = ex.Message
+            failed = True
             MessageBox.Show(ex.Message, "Alert", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
@@ -231,7 +235,7 @@ Public Class InterfaceReplenishLabelsForm3
             TxtLog.ScrollToCaret()
             Dim MdI As InterfaceReplenishLabelsMDI = Me.ParentForm
             MdI.BtnBack.Enabled = True
-            MdI.BtnNext.Enabled = True
+            MdI.BtnNext.Enabled = Not failed
             BtnViewBadFile.Visible = bad
             BtnViewBadFile.Enabled = bad
 
