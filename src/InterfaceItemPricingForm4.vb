@@ -66,13 +66,18 @@ Public Class InterfaceItemPricingForm4
                 TextoLog += "Linea <" & vo.ILDRG_LINE.ToString & ">: " & vo.ILDRG_ERROR_MESSAGE & vbNewLine
             Next
         Catch ex As Exception
-            CCLControls.CCLUtilidades.ShowError(ex)
+            Throw
         End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         LoadingCircle1.Visible = False
         LoadingCircle1.Active = False
+        If e.Error IsNot Nothing Then
+            CCLControls.CCLUtilidades.ShowError(e.Error)
+            CType(ParentForm, InterfaceItemPricingMDI).BtnNext.Enabled = True
+            Return
+        End If
         LblProccessedRegister.Visible = True
         LblRightRegister.Visible = True
         LblWrongRegister.Visible = True

@@ -83,16 +83,18 @@ Public Class InterfaceLpnRelocateForm4
             Next
 
         Catch ex As Exception
-            CCLControls.CCLUtilidades.ShowError(ex)
-            ' The exception is not rethrown, so RunWorkerCompleted still runs and shows whatever
-            ' counts and log were reached.
-            Return
+            Throw
         End Try
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                CCLControls.CCLUtilidades.ShowError(e.Error)
+                CType(ParentForm, InterfaceLpnRelocateMDI).BtnNext.Enabled = True
+                Return
+            End If
             LblProccessedRegister.Visible = True
             LblRightRegister.Visible = True
             LblWrongRegister.Visible = True

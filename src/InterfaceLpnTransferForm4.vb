@@ -90,7 +90,7 @@ Public Class InterfaceLpnTransferForm4
                 TextoLog = TextoLog & "Linea <" & x.ILDRG_LINE.ToString & ">: " & x.ILDRG_ERROR_MESSAGE & vbCrLf
             Next
         Catch ex As Exception
-            ShowError(ex)
+            Throw
         End Try
 
     End Sub
@@ -101,6 +101,11 @@ Public Class InterfaceLpnTransferForm4
             'Deshabilita el Loading
             LoadingCircle1.Visible = False
             LoadingCircle1.Active = False
+            If e.Error IsNot Nothing Then
+                ShowError(e.Error)
+                CType(ParentForm, InterfaceLpnTransferMDI).BtnNext.Enabled = True
+                Return
+            End If
 
             LblProccessedRegister.Visible = True
             LblRightRegister.Visible = True

@@ -68,13 +68,18 @@ Public Class InterfaceReplenishLabelsForm4
                 TextoLog = TextoLog & "Linea <" & x.ILDRG_LINE.ToString & ">: " & x.ILDRG_ERROR_MESSAGE & vbCrLf
             Next
         Catch ex As Exception
-            ShowError(ex)
+            Throw
         End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         LoadingCircle1.Visible = False
         LoadingCircle1.Active = False
+        If e.Error IsNot Nothing Then
+            ShowError(e.Error)
+            CType(ParentForm, InterfaceReplenishLabelsMDI).BtnNext.Enabled = True
+            Return
+        End If
 
         LblProccessedRegister.Visible = True
         LblRightRegister.Visible = True
