@@ -94,7 +94,7 @@ Public Class InterfaceItemPricingForm4
         TxtEventLog.ReadOnly = True
         Dim MyParent = CType(ParentForm, InterfaceItemPricingMDI)
         MyParent.BtnNext.Enabled = True
-        If RegisterCount < InsertRows Then
+        If RegisterCount <> InsertRows Then
             MessageBox.Show(Util.GetResxMessage("TmtProductsInterfaceInventoryStep4Error"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
     End Sub

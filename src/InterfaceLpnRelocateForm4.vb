@@ -113,9 +113,9 @@ Public Class InterfaceLpnRelocateForm4
             'para hablitar el boton de siguiente
             Dim frm As InterfaceLpnRelocateMDI = Me.ParentForm
             frm.BtnNext.Enabled = True
-            ' Warn only when more rows were accepted than selected, e.g. 5 selected and 6
+            ' Warn whenever the rows accepted differ from those selected, e.g. 5 selected and 4
             ' inserted.
-            If RegisterCount < InsertRows Then
+            If RegisterCount <> InsertRows Then
                 MessageBox.Show(Util.GetResxMessage("TmtProductsInterfaceInventoryStep4Error"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception

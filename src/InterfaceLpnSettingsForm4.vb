@@ -98,9 +98,9 @@ Public Class InterfaceLpnSettingsForm4
             TxtEventLog.ReadOnly = True
             Dim MyParent = CType(ParentForm, InterfaceLpnSettingsMDI)
             MyParent.BtnNext.Enabled = True
-            ' The warning fires only when more rows were inserted than selected, e.g. 10 selected
-            ' and 12 inserted.
-            If RegisterCount < InsertRows Then
+            ' The warning fires whenever the rows inserted differ from those selected, e.g. 10
+            ' selected and 8 inserted.
+            If RegisterCount <> InsertRows Then
                 MessageBox.Show(Util.GetResxMessage("TmtProductsInterfaceInventoryStep4Error"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception

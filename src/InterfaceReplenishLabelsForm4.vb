@@ -100,7 +100,7 @@ Public Class InterfaceReplenishLabelsForm4
         Dim Frm As InterfaceReplenishLabelsMDI = Me.ParentForm
         Frm.BtnNext.Enabled = True
 
-        If RegisterCount < InsertRows Then
+        If RegisterCount <> InsertRows Then
             MessageBox.Show(Util.GetResxMessage("TmtProductsInterfaceInventoryStep4Error"), Util.GetResxMessage("AppError"), MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
     End Sub
