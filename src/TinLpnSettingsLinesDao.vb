@@ -105,7 +105,7 @@ Public Class TinLpnSettingsLinesDao
                 Throw New Exception(p_msg.Value)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
