@@ -227,8 +227,9 @@ Public Class CreateEditItemPricingForm
     ''' Agregar: one item and its new price from FindSelectItemSkuForm becomes a line of this batch.
     ''' </summary>
     Private Sub DatagridControlCCL_DalvodexAgregarClick(sender As Object, e As EventArgs) Handles DatagridControlCCL.CCLAgregarClick
+        Dim Frm As FindSelectItemSkuForm = Nothing
         Try
-            Dim Frm As New FindSelectItemSkuForm(ctx)
+            Frm = New FindSelectItemSkuForm(ctx)
             Dim RowNew As VMT_ITEM_PRICING_LINES_VO1 = Frm.ShowDialog()
             If Not RowNew Is Nothing AndAlso Frm.DialogResult = DialogResult.OK Then
                 Dim Line As New TMT_ITEM_PRICING_LINES
@@ -242,6 +243,8 @@ Public Class CreateEditItemPricingForm
             End If
         Catch Ex As Exception
             CCLUtilidades.ShowError(Ex)
+        Finally
+            If Frm IsNot Nothing Then Frm.Dispose()
         End Try
     End Sub
 
@@ -277,16 +280,19 @@ Public Class CreateEditItemPricingForm
     End Sub
 
     Private Sub DatagridControlCCL_DalvodexClickBotones(NombreBoton As String, Row As DataRow, CurrentCell As DataGridViewCell, DatosSeleccionados As DataTable) Handles DatagridControlCCL.CCLClickBotones
+        Dim Frm As InterfaceItemPricingMDI = Nothing
         Try
             Select Case NombreBoton
                 Case "btnItemPricingImport"
                     ' The wizard loads the lines of a sheet into this batch; they show once it closes.
-                    Dim Frm As New InterfaceItemPricingMDI(ctx, o.ITPR_ID)
+                    Frm = New InterfaceItemPricingMDI(ctx, o.ITPR_ID)
                     Frm.ShowDialog()
                     LoadDatos(True)
             End Select
         Catch Ex As Exception
             CCLUtilidades.ShowError(Ex)
+        Finally
+            If Frm IsNot Nothing Then Frm.Dispose()
         End Try
     End Sub
 

@@ -514,8 +514,9 @@ Public Class CreateEditLpnSettingsForm
     End Sub
 
     Private Sub DatagridControlCCL_DalvodexEditarClick(sender As Object, e As EventArgs) Handles DatagridControlCCL.CCLEditarClick
+        Dim frm As FindSelectLpnSettingsLinesForm = Nothing
         Try
-            Dim frm As FindSelectLpnSettingsLinesForm = New FindSelectLpnSettingsLinesForm(ctx)
+            frm = New FindSelectLpnSettingsLinesForm(ctx)
             Dim lpnsettingslines_json As List(Of VIN_LPN_SETTINGSLINES_VO1) = frm.ShowDialog()
             Dim SEQUENCE_NEXTVAL As Decimal = Nothing
             ' Both a returned list and an OK result are required. Each selected line becomes a new
@@ -572,11 +573,13 @@ Public Class CreateEditLpnSettingsForm
                     ' the block.
                     SEQUENCE_NEXTVAL = SEQUENCE_NEXTVAL + 1
                 Next
-                DatagridControlCCL.DataSource(Of VIN_LPN_SETTINGSLINES_VO1)(lines, lines.Count)
+                DatagridControlCCL.DataSource(Of VIN_LPN_SETTINGSLINES_VO1)(lines, service.TinLpnSettingsLinesGetListCount(o.LST_ID))
 
             End If
         Catch Ex As Exception
             CCLUtilidades.ShowError(Ex)
+        Finally
+            If frm IsNot Nothing Then frm.Dispose()
         End Try
     End Sub
     Private Sub DatagridControlCCL_DalvodexFilaModificada(Row As Object, sender As Object, e As DataGridViewCellEventArgs) Handles DatagridControlCCL.CCLFilaModificada
