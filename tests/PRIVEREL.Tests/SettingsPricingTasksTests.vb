@@ -101,6 +101,8 @@ Public Class SettingsPricingTasksTests
         Assert.Equal("CO", Service.TmtItemPricingGetList(OwnerId, DepotId, Nothing, Nothing, Nothing, Nothing, 0, 0, 0, Nothing).Single(Function(p) p.ITPR_ID = id).ITPR_STATE)
         Assert.Equal("OPR:10 IPR:15", CStr(Db("SELECT string_agg(TRL_REASON || ':' || trim_scale(TRL_PRICE), ' ' ORDER BY TRL_ID) FROM TIN_TRACKING_LPNS WHERE TRL_ITEM_ID = :item", "item", item)))
         Assert.Throws(Of Exception)(Sub() Service.TmtItemPricingPricingProcess(id, OwnerId, DepotId, UserName))
+        ' The batch is closed now, so a line delete fails and is reported.
+        Assert.Throws(Of Exception)(Sub() Service.TmtItemPricingLinesDelete(CInt(line), UserName))
     End Sub
 
     <Fact>

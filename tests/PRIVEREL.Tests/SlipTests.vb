@@ -46,6 +46,11 @@ Public Class SlipTests
     Public Sub SettingLineIsWrittenWhenAddedAndAFailedDeleteIsReported()
         Dim section = Db("INSERT INTO TLY_SECTIONS (SEC_CODE, SEC_DEPOT_ID, SEC_ORDER) VALUES (:code, :dpt, 1) RETURNING SEC_ID", "code", Tag, "dpt", DepotId)
         Dim lane = Db("INSERT INTO TLY_LANES (LAN_CODE, LAN_SECTION_ID, LAN_ORDER) VALUES (:code, :sec, 1) RETURNING LAN_ID", "code", Tag, "sec", section)
+        ' A line's traffic area is found by its whole code, not by a longer code that holds it.
+        For Each code In {"A" & Tag & "10", "A" & Tag & "1"}
+            Db("INSERT INTO TLY_TRAFFIC_AREAS (TRA_CODE, TRA_SECTION_ID) VALUES (:code, :sec)", "code", code, "sec", section)
+        Next
+        Assert.Equal("A" & Tag & "1", CType(Service, IServiceMain).TlyTrafficAreasGetByCode(DepotId, "a" & Tag & "1").TRA_CODE)
         Dim rack = CLng(Db("INSERT INTO TLY_RACK_POSITIONS (RCP_LANE_ID, RCP_COLUMN, RCP_HEIGHT, RCP_CODE) VALUES (:lane, 1, 1, :code) RETURNING RCP_ID", "lane", lane, "code", "R" & Tag))
         Dim item = CLng(Db("INSERT INTO TMT_ITEMS (MAI_OWNER_ID, MAI_SKU, MAI_DESCRIPTION, MAI_ITEMTYPE_ID, MAI_PRICE, MAI_UOM_HANDLING_ID, MAI_UOM_INBOUND_ID, MAI_UOM_OUTBOUND_ID, MAI_QA_STATE_DEFAULT) " &
                            "VALUES (:own, :sku, :sku, 1, 2, 1, 1, 1, 1) RETURNING MAI_ID", "own", OwnerId, "sku", "S" & Tag))
