@@ -90,7 +90,7 @@ Public Class CloseInventoryForm
     End Sub
 
 #End Region
-    Private Sub CreateInventoriesLocationsForm_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub CloseInventoryForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             ' The setting types must load first, because checking the first one sets
             ' SettingTypeId.

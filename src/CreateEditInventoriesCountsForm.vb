@@ -61,7 +61,7 @@ Public Class CreateEditInventoriesCountsForm
     ''' attached by column name, so it needs the columns. The closed-inventory lock runs last so it
     ''' overrides the grid defaults.
     ''' </summary>
-    Private Sub CreateInventoriesLocationsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub CreateEditInventoriesCountsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Try
 

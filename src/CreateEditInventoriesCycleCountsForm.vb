@@ -52,7 +52,7 @@ Public Class CreateEditInventoriesCycleCountsForm
         LoadDatos(True)
     End Sub
 
-    Private Sub CreateInventoriesLocationsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CreateEditInventoriesCycleCountsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Try
         Catch ex As Exception

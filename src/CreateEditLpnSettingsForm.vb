@@ -65,7 +65,7 @@ Public Class CreateEditLpnSettingsForm
     ''' On .NET Load runs before the first Activated, so o already exists when Activated calls
     ''' LoadDatos with o.LST_ID; under Mono Load loads the lines itself.
     ''' </summary>
-    Private Sub CreateEditExpnMarginItemForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CreateEditLpnSettingsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             LoadColumnas()
             LoadDetalleColumnasTipoComboBox()

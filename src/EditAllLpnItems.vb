@@ -18,7 +18,7 @@ Public Class EditAllLpnItems
         SetResources()
     End Sub
 
-    Private Sub CreateEditItemFieldsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub EditAllLpnItems_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Using rs As Resources.ResXResourceSet = New System.Resources.ResXResourceSet(My.Resources.langFile)
                 ' The "-" entry with ID 0 comes first, ahead of the service list.

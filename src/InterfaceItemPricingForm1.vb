@@ -175,7 +175,7 @@ Public Class InterfaceItemPricingForm1
         Return BRes
     End Function
 
-    Private Sub InterfaceItemsForm1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub InterfaceItemPricingForm1_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 #End Region

@@ -55,7 +55,7 @@ Public Class InterfaceItemPricingForm2
         Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
     End Sub
 
-    Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub InterfaceItemPricingForm2_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         Me.WindowState = FormWindowState.Maximized
     End Sub
 
@@ -184,7 +184,7 @@ Public Class InterfaceItemPricingForm2
         LoadMoves()
 
     End Sub
-    Private Sub InterfaceItemsForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceItemPricingForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
     Public Sub StartWorker1()

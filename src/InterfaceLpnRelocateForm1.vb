@@ -146,7 +146,7 @@ Public Class InterfaceLpnRelocateForm1
         Return bEnable
     End Function
 
-    Private Sub InterfaceItemsForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnRelocateForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 End Class

@@ -42,7 +42,7 @@ Public Class InterfaceLpnRelocateForm2
         Me.Text = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
     End Sub
 
-    Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub InterfaceLpnRelocateForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Me.WindowState = FormWindowState.Maximized
     End Sub
     Private Sub loadRangeFromXls(sFileName As String, sSheetName As String, sFileExt As String)
@@ -179,7 +179,7 @@ Public Class InterfaceLpnRelocateForm2
 
     End Sub
 
-    Private Sub InterfaceItemsForm2_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub InterfaceLpnRelocateForm2_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

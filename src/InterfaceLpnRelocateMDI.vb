@@ -121,7 +121,7 @@ Public Class InterfaceLpnRelocateMDI
         End Try
     End Sub
 
-    Private Sub InterfaceItemsMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnRelocateMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Creación de formularios.
         _forms.Add(New InterfaceLpnRelocateForm1)                    'Formulario 1 de interface.
         _forms.Add(New InterfaceLpnRelocateForm2(ctx, String.Empty, Nothing))

@@ -193,7 +193,7 @@ Public Class InterfaceLpnSettingsForm1
     End Function
 #End Region
 
-    Private Sub InterfaceItemsForm1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub InterfaceLpnSettingsForm1_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 End Class

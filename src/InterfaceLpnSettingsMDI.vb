@@ -121,7 +121,7 @@ Public Class InterfaceLpnSettingsMDI
         End Try
     End Sub
 
-    Private Sub InterfaceItemsMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnSettingsMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The order of these adds fixes which form each step index refers to.
         _forms.Add(New InterfaceLpnSettingsForm1())
         _forms.Add(New InterfaceLpnSettingsForm2(ctx, String.Empty, 0, Nothing))

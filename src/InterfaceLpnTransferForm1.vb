@@ -147,7 +147,7 @@ Public Class InterfaceLpnTransferForm1
     End Function
 #End Region
 
-    Private Sub InterfaceItemsForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnTransferForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 End Class

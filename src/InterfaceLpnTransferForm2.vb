@@ -50,7 +50,7 @@ Public Class InterfaceLpnTransferForm2
     Private Sub SetResources()
         Me.Text = Util.GetResxMessage("VinLpnTransferInterfaceNameFrm")
     End Sub
-    Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub InterfaceLpnTransferForm2_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Me.WindowState = FormWindowState.Maximized
     End Sub
     Private Sub loadRangeFromXls(ByVal sFileName As String, ByVal sSheetName As String, ByVal sFileExt As String)
@@ -173,7 +173,7 @@ Public Class InterfaceLpnTransferForm2
         LoadMoves()
     End Sub
 
-    Private Sub InterfaceItemsForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnTransferForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

@@ -119,7 +119,7 @@ Public Class InterfaceLpnTransferMDI
 
     End Sub
 
-    Private Sub InterfaceItemsMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceLpnTransferMDI_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         _forms.Add(New InterfaceLpnTransferForm1())
         ' Holds slot 1 until BtnNext_Click replaces it; it is never shown.
         _forms.Add(New InterfaceLpnTransferForm2(ctx, String.Empty, Nothing))

@@ -180,7 +180,7 @@ Public Class InterfaceReplenishLabelsForm1
         Return valido
     End Function
 
-    Private Sub InterfaceItemsForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceReplenishLabelsForm1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 End Class

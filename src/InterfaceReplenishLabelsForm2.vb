@@ -46,7 +46,7 @@ Public Class InterfaceReplenishLabelsForm2
         Name = Util.GetResxMessage("VinLpnRelocateInterfaceNameFrm")
     End Sub
 
-    Private Sub InterfaceItemsForm2_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+    Private Sub InterfaceReplenishLabelsForm2_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
         Me.WindowState = FormWindowState.Maximized
 
@@ -180,7 +180,7 @@ Public Class InterfaceReplenishLabelsForm2
         LoadMoves()
     End Sub
 
-    Private Sub InterfaceItemsForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub InterfaceReplenishLabelsForm2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

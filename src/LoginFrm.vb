@@ -54,7 +54,7 @@ Public Class LoginFrm
 
     End Sub
 
-    Private Sub LoginForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub LoginFrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Me.UsernameTextBox.Focus()
             ' If this fails on load, the application shuts down after the error message.

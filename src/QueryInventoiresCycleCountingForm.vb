@@ -37,7 +37,7 @@ Public Class QueryInventoiresCycleCountingForm
         End Try
     End Sub
 
-    Private Sub QueryInventoiresForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryInventoiresCycleCountingForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' Columns are defined before any data is bound. No data is loaded here, so the grid
             ' stays empty until Search is clicked.

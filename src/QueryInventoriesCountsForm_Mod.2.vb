@@ -75,7 +75,7 @@ Partial Public Class QueryInventoriesCountsForm_Mod
 
     End Sub
 
-    Private Sub QueryInventoriesCountsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub QueryInventoriesCountsForm_Mod_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
 

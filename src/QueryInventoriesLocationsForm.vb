@@ -75,7 +75,7 @@ Public Class QueryInventoriesLocationsForm
     _InventarioCerrado = InventarioCerrado
   End Sub
 
-  Private Sub CreateInventoriesLocationsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub QueryInventoriesLocationsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Try
 
       ' Selects "50" before the first load so the page size is set when the first query runs.

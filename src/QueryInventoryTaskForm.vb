@@ -44,7 +44,7 @@ Public Class QueryInventoryTaskForm
     ''' Fires every time the form regains focus, so each activation re-queries the task lines and
     ''' rebuilds the report.
     ''' </summary>
-    Private Sub CreateEditLpnSettingsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub QueryInventoryTaskForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         If _SkipActivatedRefresh Then
             _SkipActivatedRefresh = False
             Return

@@ -40,7 +40,7 @@ Public Class QueryLpnItemsHistoryForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub QueryQualityStatesForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub QueryLpnItemsHistoryForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Try
             ' The custom toolbar buttons are added once, when the form loads.
             LoadBotonesPersonalizados()

@@ -22,7 +22,7 @@ Public Class QueryLpnQualityStatesForm
         SetResources()
     End Sub
 
-    Private Sub QueryQualityStatesForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryLpnQualityStatesForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             LoadBotonesPersonalizados()
         Catch ex As Exception

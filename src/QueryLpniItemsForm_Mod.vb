@@ -38,7 +38,7 @@ Public Class QueryLpniItemsForm_Mod
     Private Sub InitializeNavigator()
 
     End Sub
-    Private Sub QueryQualityStatesForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryLpniItemsForm_Mod_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ApplyCustomStyleDG1()
             LoadBotonesPersonalizados()

@@ -43,10 +43,10 @@ Public Class QueryReplenishTaskToConfirmForm
 #End Region
 
 #Region "Eventos"
-    Private Sub CreateEditLpnSettingsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub QueryReplenishTaskToConfirmForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
     End Sub
 
-    Private Sub CreateEditExpnMarginItemForm_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub QueryReplenishTaskToConfirmForm_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Try
             LoadDatos(True)
         Catch ex As Exception

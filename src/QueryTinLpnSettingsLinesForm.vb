@@ -57,7 +57,7 @@ Public Class QueryTinLpnSettingsLinesForm
     ''' On .NET Load runs before the first Activated; under Mono it comes after, so Load shows the
     ''' report itself. The service query runs again on every activation.
     ''' </summary>
-    Private Sub CreateEditLpnSettingsForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+    Private Sub QueryTinLpnSettingsLinesForm_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Try
             If SettingsLine IsNot Nothing Then RefreshReport(True)
         Catch ex As Exception

@@ -79,7 +79,7 @@ Public Class QueryTinTackingLpnsForm : Implements CCLControls.CCLIDatagridContro
     ''' Errors are shown once, and any later load steps are skipped. Column setup runs after the
     ''' buttons are disabled.
     ''' </summary>
-    Private Sub QueryLpnSettingsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub QueryTinTackingLpnsForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             LoadValuesForm()
             LoadColumnas()
