@@ -1,5 +1,5 @@
 ''' <summary>
-''' Slips that gave a wrong result (issue 17), shown through the program's own classes as the
+''' Slips that gave a wrong result, shown through the program's own classes as the
 ''' screens call them, no window opened: the item pricing search, the lines of an LPN setting and
 ''' step 2 of the import wizards. Each test makes its own owner and depot under a code of its own.
 ''' </summary>
