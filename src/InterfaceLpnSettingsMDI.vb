@@ -54,9 +54,8 @@ Public Class InterfaceLpnSettingsMDI
 
                     ' The placeholder from Load is replaced here, so step 2 always gets Uid, the
                     ' record id and the parameters gathered by step 1.
-                    Dim oldFrm2 As Form = _forms(_index)
-                    oldFrm2.Close()
-                    oldFrm2.Dispose()
+                    _forms(_index).Close()
+                    _forms(_index).Dispose()
                     _forms(_index) = New InterfaceLpnSettingsForm2(ctx, Uid, _LpnItemPricingId, frm.GetParameters())
                     Dim frm2 As InterfaceLpnSettingsForm2 = _forms(_index)
                     frm2.MdiParent = Me
