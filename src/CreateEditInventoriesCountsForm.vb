@@ -297,7 +297,7 @@ Public Class CreateEditInventoriesCountsForm
             End Select
 
         Catch ex As Exception
-
+            CCLUtilidades.ShowError(ex)
         End Try
     End Sub
 
@@ -390,7 +390,7 @@ Public Class CreateEditInventoriesCountsForm
             ' The edited value is sent as text together with its column name, so the DAO decides
             ' how each column is stored. The current INVC_QTY is sent with every edit, whichever
             ' column changed.
-            inventariesDAO.UpdateCounts(_ctx.Owner.OWN_ID, _ctx.Depot.DPT_ID, CDec(Row("INVC_ID")), NombreColumna, CStr(Row(NombreColumna)), _ctx.UserName, CDec(Row("INVC_QTY")))
+            inventariesDAO.UpdateCounts(_ctx.Owner.OWN_ID, _ctx.Depot.DPT_ID, CDec(Row("INVC_ID")), NombreColumna, Row(NombreColumna).ToString(), _ctx.UserName, CDec(Row("INVC_QTY")))
             ' Entity Framework keeps the entities it has already loaded, so a new context is
             ' created and handed to the DAO before reloading. Without this, the list could show
             ' values read before the update.
