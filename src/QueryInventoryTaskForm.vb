@@ -120,7 +120,6 @@ Public Class QueryInventoryTaskForm
                     ReportParameter.Add(New ReportParameter("ExpiryDateLbl", res.GetString("AppExpiryDateLbl")))
                     ReportParameter.Add(New ReportParameter("StateLbl", res.GetString("AppStateLbl")))
                     ReportParameter.Add(New ReportParameter("BalanceLbl", res.GetString("AppBalanceLbl")))
-                    ReportParameter.Add(New ReportParameter("CountLbl", res.GetString("AppCountLbl")))
 
                     ReportParameter.Add(New ReportParameter("UomLbl", res.GetString("AppUomCodeLbl")))
 
