@@ -343,9 +343,10 @@ Public Class FindTmtItemsForm
                 End If
             Next
 
-            ' The grid is rebound to a new array each time, so rows added to l show up. The same
-            ' rebinding also raises CellValueChanged-driven recounts.
+            ' The grid is rebound to a new array each time, so rows added to l show up. Rebinding
+            ' raises no CellValueChanged, so the total is recounted here.
             DgvAddedItem.DataSource = l.ToArray()
+            CountQty()
 
             Using rm As New Resources.ResXResourceSet(My.Resources.langFile)
                 TlsAddToList.Text = rm.GetString("AppRowCountLbl") & CStr(DgvAddedItem.RowCount)
@@ -379,6 +380,7 @@ Public Class FindTmtItemsForm
             ' Rebind only after the loop. The grid still shows the old array while SelectedRows is
             ' being walked.
             DgvAddedItem.DataSource = l.ToArray()
+            CountQty()
 
             Using rm As New Resources.ResXResourceSet(My.Resources.langFile)
                 TlsAddToList.Text = rm.GetString("AppRowCountLbl") & CStr(DgvAddedItem.RowCount)
