@@ -489,11 +489,11 @@ Public Class CreateEditLpnSettingsForm
                 SettingLinesCreate.LSL_ITEM_PRICE = RowNew.LSL_ITEM_PRICE
                 SettingLinesCreate.LSL_ITEM_QA_STATE_NAME = RowNew.LSL_ITEM_QA_STATE_NAME
                 SettingLinesCreate.LSL_UOM_DESCRIPTION = RowNew.LSL_UOM_DESCRIPTION
-                ' Both price fields are quantity times unit price, and LSL_TAXES is copied but not
-                ' added. Example: 3 units at 2.50 give 7.50 in both LSL_PRICE and LSL_PRICETAX.
+                ' LSL_PRICE is quantity times unit price, and LSL_PRICETAX adds LSL_TAXES, the item's
+                ' tax rate in percent. Example: 3 units at 2.50 with 19 give 7.50 and 8.93.
                 SettingLinesCreate.LSL_PRICE = RowNew.LSL_QTY * RowNew.LSL_ITEM_PRICE
                 SettingLinesCreate.LSL_TAXES = RowNew.LSL_TAXES
-                SettingLinesCreate.LSL_PRICETAX = RowNew.LSL_QTY * RowNew.LSL_ITEM_PRICE
+                SettingLinesCreate.LSL_PRICETAX = Math.Round(RowNew.LSL_QTY * RowNew.LSL_ITEM_PRICE * (1 + RowNew.LSL_TAXES / 100), 2, MidpointRounding.AwayFromZero)
                 SettingLinesCreate.LSL_PACKAGING = RowNew.LSL_PACKAGING
                 SettingLinesCreate.LSL_UOM_ID = RowNew.LSL_UOM_ID
                 SettingLinesCreate.LSL_ITEM_WEIGHT = RowNew.LSL_ITEM_WEIGHT
@@ -557,11 +557,11 @@ Public Class CreateEditLpnSettingsForm
                     SettingLinesCreate.LSL_ITEM_PRICE = lpnsettingslines_jsons.LSL_ITEM_PRICE
                     SettingLinesCreate.LSL_ITEM_QA_STATE_NAME = lpnsettingslines_jsons.LSL_ITEM_QA_STATE_NAME
                     SettingLinesCreate.LSL_UOM_DESCRIPTION = lpnsettingslines_jsons.LSL_UOM_DESCRIPTION
-                    ' Same rule as a single added line: quantity times unit price in both fields,
-                    ' with taxes not included.
+                    ' Same rule as a single added line: quantity times unit price, then with the tax
+                    ' rate added.
                     SettingLinesCreate.LSL_PRICE = lpnsettingslines_jsons.LSL_QTY * lpnsettingslines_jsons.LSL_ITEM_PRICE
                     SettingLinesCreate.LSL_TAXES = lpnsettingslines_jsons.LSL_TAXES
-                    SettingLinesCreate.LSL_PRICETAX = lpnsettingslines_jsons.LSL_QTY * lpnsettingslines_jsons.LSL_ITEM_PRICE
+                    SettingLinesCreate.LSL_PRICETAX = Math.Round(lpnsettingslines_jsons.LSL_QTY * lpnsettingslines_jsons.LSL_ITEM_PRICE * (1 + lpnsettingslines_jsons.LSL_TAXES / 100), 2, MidpointRounding.AwayFromZero)
                     SettingLinesCreate.LSL_PACKAGING = lpnsettingslines_jsons.LSL_PACKAGING
                     SettingLinesCreate.LSL_UOM_ID = lpnsettingslines_jsons.LSL_UOM_ID
                     SettingLinesCreate.LSL_ITEM_WEIGHT = lpnsettingslines_jsons.LSL_ITEM_WEIGHT

@@ -226,12 +226,14 @@ Public Class FindSelectLpnSettingsLinesForm
     End Sub
 
     ''' <summary>
-    ''' The typed quantity is added to the stock before to give the quantity after.
+    ''' The typed quantity is added to the stock before to give the quantity after, and each line
+    ''' takes its item's tax rate.
     ''' </summary>
     Private Sub BtnSelect_Click(sender As Object, e As EventArgs) Handles BtnSelect.Click
         DgvAddedItem.EndEdit()
         For Each Line As VIN_LPN_SETTINGSLINES_VO1 In l
             Line.LSL_QTY_AFTER = Line.LSL_QTY_BEFORE + Line.LSL_QTY
+            Line.LSL_TAXES = service.VmtItemsGetList(ctx.Owner.OWN_ID, Line.LSL_ITEM_SKU).MAI_TAXES
         Next
         DialogResult = DialogResult.OK
         Close()

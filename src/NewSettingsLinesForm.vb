@@ -203,6 +203,7 @@ Public Class NewSettingsLinesForm
             Line.LSL_ITEM_SKU = item.MAI_SKU
             Line.LSL_ITEM_DESCRIPTION = item.MAI_DESCRIPTION
             Line.LSL_ITEM_PRICE = item.MAI_PRICE
+            Line.LSL_TAXES = item.MAI_TAXES
             Line.LSL_UOM_ID = item.MAI_UOM_HANDLING_ID
             Line.LSL_UOM_DESCRIPTION = item.UOM_NAME_HANDLING
             Line.LSL_PACKAGING = item.MAI_PACKAGING

@@ -24,6 +24,8 @@ Public Class VMT_ITEMS_VO1
     ''' Not nullable, so an unset price reads as 0.
     ''' </summary>
     Public Property MAI_PRICE As Decimal
+    ''' <summary>The tax rate in percent.</summary>
+    Public Property MAI_TAXES As Decimal
     Public Property MAI_UOM_HANDLING_ID As Long
     Public Property UOM_NAME_HANDLING As String
     Public Property MAI_UOM_PACKING_ID As Long?

@@ -52,8 +52,10 @@ Public Class SlipTests
         Next
         Assert.Equal("A" & Tag & "1", CType(Service, IServiceMain).TlyTrafficAreasGetByCode(DepotId, "a" & Tag & "1").TRA_CODE)
         Dim rack = CLng(Db("INSERT INTO TLY_RACK_POSITIONS (RCP_LANE_ID, RCP_COLUMN, RCP_HEIGHT, RCP_CODE) VALUES (:lane, 1, 1, :code) RETURNING RCP_ID", "lane", lane, "code", "R" & Tag))
-        Dim item = CLng(Db("INSERT INTO TMT_ITEMS (MAI_OWNER_ID, MAI_SKU, MAI_DESCRIPTION, MAI_ITEMTYPE_ID, MAI_PRICE, MAI_UOM_HANDLING_ID, MAI_UOM_INBOUND_ID, MAI_UOM_OUTBOUND_ID, MAI_QA_STATE_DEFAULT) " &
-                           "VALUES (:own, :sku, :sku, 1, 2, 1, 1, 1, 1) RETURNING MAI_ID", "own", OwnerId, "sku", "S" & Tag))
+        Dim item = CLng(Db("INSERT INTO TMT_ITEMS (MAI_OWNER_ID, MAI_SKU, MAI_DESCRIPTION, MAI_ITEMTYPE_ID, MAI_PRICE, MAI_TAXES, MAI_UOM_HANDLING_ID, MAI_UOM_INBOUND_ID, MAI_UOM_OUTBOUND_ID, MAI_QA_STATE_DEFAULT) " &
+                           "VALUES (:own, :sku, :sku, 1, 2, 19, 1, 1, 1, 1) RETURNING MAI_ID", "own", OwnerId, "sku", "S" & Tag))
+        ' The item as the line dialogs look it up carries its tax rate, which the line's price with tax adds.
+        Assert.Equal(19D, Service.VmtItemsGetList(OwnerId, "S" & Tag).MAI_TAXES)
         Dim id = Service.TinLpnSettingsSequence()
         Service.TinLpnSettingsInsert(New VIN_LPN_SETTINGS_VO1 With {.LST_ID = id, .LST_OWNER_ID = OwnerId, .LST_DEPOT_ID = DepotId, .LST_DOCUMENT = "NA-" & id, .LST_NOTES = Tag, .LST_DATE = Date.Today}, UserName)
 
